@@ -21,6 +21,10 @@ Public Enum AlreViaSystemType
     GoldII = 21
     ''' <summary>AlreVia-XA Rev.A</summary>
     XA20RevA = 22
+    ''' <summary>AlreVia-Pro II (T12)</summary>
+    ProT12 = 23
+    ''' <summary>AlreVia-Gold III</summary>
+    GoldIII = 24
 
 End Enum
 End Namespace

@@ -589,7 +589,7 @@ Partial Public Class CalibrationForm
                     Case CalibrationState.KalAdcOffsetUserInput
                         If ParseUserInputVoltage(UserInputOffsetRatedValueInVolt, UserInputOffsetMarginInVolt, calibrationData.PgaGain, adcOffsetInVolt) Then
                             Select Case calibrationData.CalibrationCoreData.AlreViaSystemType
-                                Case AlreViaSystemType.XA20RevA, AlreViaSystemType.XA20
+                                Case AlreViaSystemType.XA20RevA
                                     'Muss nod20-Bits gerechnet werden, da AlreViaController das brauch.
                                     'XA20revA hat AlreVia-Gold-II, der intern mit 18 Bits rechnet.
                                     calibrationData.UserInputInDigits = Tools.VoltToDigit(adcOffsetInVolt, calibrationResultNod20.Bit18, calibrationData.PgaGain)

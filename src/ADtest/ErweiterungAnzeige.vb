@@ -42,14 +42,14 @@ Partial Public Class ErweiterungAnzeige
     End Sub
 
     ''' <summary>
-    ''' Shown only for the given system type: Info mode shows installed modules, Einstellen mode
+    ''' Shown only for the given system type: Info mode shows installed modules, Manage mode
     ''' shows every module that is not Auto, and Unsichtbar hides it in both.
     ''' </summary>
     Friend Sub SetVisible(ByVal systemTyp As AlreViaSystemType)
 
         If erweiterung.AlreViaSystemType = systemTyp Then
             If ((aktuellerAnzeigeModus = AnzeigeModus.Info AndAlso erweiterung.Installiert) OrElse _
-                (aktuellerAnzeigeModus = AnzeigeModus.Einstellen AndAlso Not erweiterung.Auto)) Then
+                (aktuellerAnzeigeModus = AnzeigeModus.Manage AndAlso Not erweiterung.Auto)) Then
                 Visible = Not erweiterung.Unsichtbar
             Else
                 Visible = False

@@ -51,5 +51,11 @@ Public Enum ErweiterungsTyp
     XA20CNT6 = &H20000%
     XA20CNT7 = &H40000%
     XA20FLASH = &H80000%
+    XA20MUX_Fast_Bit0 = &H100000%
+    XA20MUX_Fast_Bit1 = &H200000%
+    XA20F = &H400000%
+    XA20M1 = &H800000%
+    XA20M2 = &H1000000%
+    XA20M4 = &H2000000%
 End Enum
 End Namespace

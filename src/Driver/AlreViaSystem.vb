@@ -122,7 +122,7 @@ Namespace Driver
         ''' type is T12_1; any other combination rebuilds it. Without a type, the loader is created
         ''' once from the device's processor type and then returned as cached.
         ''' </summary>
-        Default Public ReadOnly Property Bootloader(Optional ByVal givenProcessorType As ProcessorType? = Nothing) As BootloaderInterface
+        Public ReadOnly Property Bootloader(Optional ByVal givenProcessorType As ProcessorType? = Nothing) As BootloaderInterface
             Get
                 If givenProcessorType IsNot Nothing Then
                     If _Bootloader Is Nothing Then

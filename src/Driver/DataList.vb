@@ -20,7 +20,8 @@ Namespace Driver
         <Browsable(False)> _
         Default Public ReadOnly Property Item(ByVal dataNumber As Integer) As Data
             Get
-                _AlreViaSystem.CheckDataNumber(dataNumber)
+                Dim e As Exception = Tools.CheckDataNumber(dataNumber)
+                If Not e Is Nothing Then Throw e
                 Return _Datas(dataNumber)
             End Get
         End Property

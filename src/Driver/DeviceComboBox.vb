@@ -70,7 +70,7 @@ Namespace Driver
         ''' </summary>
         Public Shared Function IsUsbDeviceConnected(ByVal deviceNumber As Integer) As Boolean
             ' Only code 1 returns True here, while GetConnectionType also maps 11 to Usb.
-            Dim _ADuInst As Integer = NativeMethods.ADGetConnectionType(deviceNumber)
+            Dim _ADuInst As Integer = NativeMethods.GetConnectionType(deviceNumber)
             Select Case _ADuInst
                 Case 1
                     Return True
@@ -95,7 +95,7 @@ Namespace Driver
         ''' </summary>
         ''' <param name="deviceNumber">The AlreVia device number (must be between 1 and 32).</param>
         Public Shared Function GetConnectionType(ByVal deviceNumber As Integer) As DeviceConnectionType
-            Select Case NativeMethods.ADGetConnectionType(deviceNumber)
+            Select Case NativeMethods.GetConnectionType(deviceNumber)
                 Case 0
                     Return DeviceConnectionType.Link
                 Case 1, 11

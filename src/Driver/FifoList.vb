@@ -19,7 +19,8 @@ Namespace Driver
         Default Public ReadOnly Property Item(ByVal fifoNumber As Integer) As Fifo
             Get
                 'CheckDataNumber is also suitable for Fifos, as there are as many Fifos as Data entries
-                _AlreViaSystem.CheckDataNumber(fifoNumber)
+                Dim e As Exception = Tools.CheckDataNumber(fifoNumber)
+                If Not e Is Nothing Then Throw e
                 Return _Fifos(fifoNumber)
             End Get
         End Property

@@ -32,7 +32,8 @@ Namespace Driver
         ''' <value>(Read-only)</value>
         Public Property Item(ByVal processNumber As Integer) As Process Implements IList(Of Process).Item
             Get
-                _AlreViaSystem.CheckProcessNumber(processNumber)
+                Dim e As Exception = Tools.CheckProcessNumber(processNumber)
+                If Not e Is Nothing Then Throw e
                 ' Number 1 maps to position 0 and number MaxCount to position 15.
                 Return _Processes(processNumber - 1)
             End Get

@@ -24,6 +24,7 @@ Namespace Driver
             CurrentUser = 1
             LocalMachine = 2
             'Current user first; if key is not found there, try local machine
+            Both = CurrentUser Or LocalMachine
         End Enum
         Public Const RestrictedModeErrorMessage As String = "This program has no access to AlreVia-systems," & vbCr & _
                                                             "because the AlreVia RESTRICTED MODE is enabled." & vbCr & _

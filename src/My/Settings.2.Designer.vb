@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 Option Explicit On
 
 
@@ -26,7 +26,7 @@ Namespace My
     Friend Module SettingsAccessor
         
         <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
-        Friend ReadOnly Property Settings() As Global.AlreVia.My.AppSettings
+        Friend ReadOnly Property AppSettingsInstance() As Global.AlreVia.My.AppSettings
             Get
                 Return Global.AlreVia.My.AppSettings.Default
             End Get

@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 Option Explicit On
 
 
@@ -26,7 +26,7 @@ Namespace My
     Friend Module MySettingsProvider
         
         <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
-        Friend ReadOnly Property Settings() As AppSettings2
+        Friend ReadOnly Property AppSettings2Instance() As AppSettings2
             Get
                 Return AppSettings2.Default
             End Get

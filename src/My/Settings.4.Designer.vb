@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 Option Explicit On
 
 
@@ -26,7 +26,7 @@ Namespace My
     Friend Module SettingsModule
         
         <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
-        Friend ReadOnly Property Settings() As Global.AlreVia.My.UserSettings
+        Friend ReadOnly Property UserSettingsInstance() As Global.AlreVia.My.UserSettings
             Get
                 Return Global.AlreVia.My.UserSettings.Default
             End Get
