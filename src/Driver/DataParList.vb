@@ -1033,9 +1033,8 @@ Namespace Driver
 		<Description("get the processor frequency."), Browsable(False)> _
 		Public ReadOnly Property Frequency() As ProcessorFrequency
 			Get
-				' VB's / operator divides in floating point, so T9 passes 2.5E-8 here rather than
-				' 0.
-				Return New ProcessorFrequency(1 / TicksPerSecond)
+				' One tick per period: T9 runs at 40 MHz.
+				Return New ProcessorFrequency(TicksPerSecond)
 			End Get
 		End Property
 

@@ -254,9 +254,9 @@ Namespace Driver
         End Sub
 
         Public Function isDllDebugModeEnabled() As Boolean
-            ' Called with no path and zero size as a probe; only the "already enabled" result
+            ' Called with an empty path and zero size as a probe; only the "already enabled" result
             ' counts as enabled, every other result as disabled.
-            Select Case NativeMethods.DebugModeOn(Nothing, 0)
+            Select Case NativeMethods.DebugModeOn("", 0)
                 Case -2 : Return True
                 Case Else : Return False
             End Select
