@@ -9,8 +9,9 @@
  * the DLL debug mode.
  *
  * Settings (environment):
- *   ALREVIA_DEVICES  device numbers with their connection, e.g. "1" or "1,2:tcp,3:link"
- *                    (usb when not given). Default "1".
+ *   ALREVIA_DEVICES  device numbers with their connection and, optionally, the system type of the
+ *                    hardware as ADtest numbers it, e.g. "1" or "1,2:tcp,3:link:20"
+ *                    (usb and any type when not given). Default "1".
  *   ALREVIA_MODULES  extension mask the device reports to the ADtest processes (default 0).
  *
  * Once a process file named adtest<Type>.* is started in slot 11 the stand-in also plays the part
@@ -137,7 +138,8 @@ static void read_settings(void)
             s++;
             if (!strncmp(s, "tcp", 3)) d->connection = 2;
             else if (!strncmp(s, "link", 4)) d->connection = 0;
-            while (*s && *s != ',') s++;
+            while (*s && *s != ',' && *s != ':') s++;
+            if (*s == ':') d->hardware_type = (int)strtol(s + 1, (char **)&s, 10);
         }
         if (*s == ',') s++;
     }
@@ -251,10 +253,12 @@ EXPORT int32_t e_ADboot(char *file, int16_t number, int32_t board_size, int16_t 
     }
     fclose(f);
     for (int n = 1; n <= MAX_DATA; n++) clear_data(d, n);
-    int conn = d->connection, no = d->number;
+    Device kept = *d;
     memset(d, 0, sizeof *d);
-    d->number = no;
-    d->connection = conn;
+    d->number = kept.number;
+    d->connection = kept.connection;
+    d->hardware_type = kept.hardware_type;
+    d->keep = kept.keep;
     d->processor = code;
     reset_memory(d);
     *err = 0;

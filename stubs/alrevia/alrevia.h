@@ -44,15 +44,28 @@ typedef struct {
     char name[128];
 } Process;
 
+#define EEPROM_SIZE 72
+
+/* What the device keeps across boots: its calibration EEPROM with the date of the last calibration
+ * (day, month, year, source 1 user / 2 factory). */
+typedef struct {
+    int eeprom_written;
+    int32_t eeprom[EEPROM_SIZE + 1];
+    int32_t cal_date[5];
+} Keep;
+
 /* State of the ADtest device processes that the stand-in plays (adtest.c). */
 typedef struct {
-    int system_type, tick, state;
-    int counter[8];
-    int cal_measured[8];
+    int active, system_type, eeprom_length, last_cal_state;
+    int32_t last_dout;
+    int32_t counter[8];
+    double edge_time[32][2], period[32], high[32];
+    int32_t undo[EEPROM_SIZE + 1], undo_channel[EEPROM_SIZE + 1];
 } Adtest;
 
 typedef struct {
-    int number, connection, processor;
+    int number, connection, hardware_type, processor;
+    Keep keep;
     long memory_total[MEM_TYPES], memory_free[MEM_TYPES];
     int32_t par[MAX_PAR + 1];
     double fpar[MAX_PAR + 1];
