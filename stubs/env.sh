@@ -1,7 +1,7 @@
 # Stand-ins of stubs/ for this shell (source it: ". stubs/env.sh"). Builds the native device library
 # and the compiler stand-in, writes the registry values that the driver and the compilers read
 # (Mono keeps the registry in files) and exports what Mono needs to find the library.
-STUBS="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
+export STUBS="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 gcc -shared -fPIC -O2 -fvisibility=hidden -o "$STUBS/alrevia/libalrevia64.so" "$STUBS"/alrevia/*.c || return 1
 export LD_LIBRARY_PATH="$STUBS/alrevia${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all

@@ -181,9 +181,10 @@ EXPORT int32_t ADGetConnectionTyp(int16_t number)
 
 EXPORT int16_t e_get_dev_id(int16_t number, int32_t *values, int32_t *err)
 {
-    Device *d = booted_device(number, err, "e_get_dev_id");
-    if (!d) return 1;
-    if (d->connection != 2) { *err = ERR_NOT_ETHERNET; return 1; }
+    /* The network identity is known from the connection, before any boot. */
+    Device *d = find_device(number);
+    *err = !d ? ERR_UNKNOWN_DEVICE : d->connection != 2 ? ERR_NOT_ETHERNET : 0;
+    if (*err) return 1;
     /* A locally administered MAC address made from the device number, and the loopback address. */
     values[0] = 0x0200;
     values[1] = d->number;
