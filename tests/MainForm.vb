@@ -1,5 +1,6 @@
 Imports System.IO
 Imports AlreVia.ADtest
+Imports AlreVia.Controls
 Imports AlreVia.Driver
 
 ''' <summary>
@@ -38,16 +39,38 @@ Friend Module MainForm
         Tick(controller)
     End Sub
 
-    Friend Function Started(type As AlreViaSystemType) As HauptForm
+    Friend Function Started(type As AlreViaSystemType, Optional device As Integer = 1) As HauptForm
         Dim form = NewMainForm()
         ' The boot dialog asks before it boots a device that already answers; the test says yes.
         Dim bootForm As BootForm = GetMember(form, "bootFenster")
         RemoveHandler form.alreviaController.StartSystemBereitsGebootet, AddressOf bootForm.StartSystemBereitsGebootet
         AddHandler form.alreviaController.StartSystemBereitsGebootet, Sub(ByRef answer As DialogResult) answer = DialogResult.Yes
-        StartBehindExtendedMode(form.alreviaController, type)
+        StartBehindExtendedMode(form.alreviaController, type, device)
         Tick(form.alreviaController)
         Return form
     End Function
+
+    ''' <summary>
+    ''' The user types a voltage into an analog output and presses Enter.
+    ''' </summary>
+    Friend Sub TypeVolts(channel As AnalogIoChannel, volts As String)
+        channel.SpannungTextBox.Text = volts
+        CallMember(channel.SpannungTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>
+    ''' The user clicks a button, shown or not.
+    ''' </summary>
+    Friend Sub Click(button As Control)
+        CallMember(button, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' The user clicks the switch of a digital channel.
+    ''' </summary>
+    Friend Sub ClickSwitch(channel As DioChannel)
+        CallMember(channel, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 7, channel.Height - 10, 0))
+    End Sub
 
     ''' <summary>
     ''' One tick of the controller's one-second timer.

@@ -276,8 +276,7 @@ void adtest_process_started(Device *d, int n)
     /* The process reads the type from the hardware; an unsupported Pro II ends it. */
     int hardware = d->hardware_type ? d->hardware_type : type;
     put(d, D_CONFIG, C_TYPE, hardware);
-    const char *modules = getenv("ALREVIA_MODULES");
-    put(d, D_CONFIG, C_MODULES, modules ? strtol(modules, NULL, 0) : 0);
+    put(d, D_CONFIG, C_MODULES, d->modules);
     d->par[P_STATE] = hardware == PRO_T11 || hardware == PRO_T12 ? S_END : S_WAIT_FOR_GUI;
     a->active = 1;
 }

@@ -9,10 +9,11 @@
  * the DLL debug mode.
  *
  * Settings (environment):
- *   ALREVIA_DEVICES  device numbers with their connection and, optionally, the system type of the
- *                    hardware as ADtest numbers it, e.g. "1" or "1,2:tcp,3:link:20"
- *                    (usb and any type when not given). Default "1".
- *   ALREVIA_MODULES  extension mask the device reports to the ADtest processes (default 0).
+ *   ALREVIA_DEVICES  the devices: number[:connection[:system type[:extension mask]]], e.g. "1" or
+ *                    "1,2:tcp,3:link:20,4:usb:22:0xD1". The connection is usb, tcp or link (usb
+ *                    when not given), the system type as ADtest numbers it (0: whatever is booted),
+ *                    the extension mask what the hardware reports to ADtest's process (0: none).
+ *                    Default "1".
  *
  * Once a process file named adtest<Type>.* is started in slot 11 the stand-in also plays the part
  * of the ADtest device processes (adtest.c).
@@ -140,6 +141,7 @@ static void read_settings(void)
             else if (!strncmp(s, "link", 4)) d->connection = 0;
             while (*s && *s != ',' && *s != ':') s++;
             if (*s == ':') d->hardware_type = (int)strtol(s + 1, (char **)&s, 10);
+            if (*s == ':') d->modules = (int32_t)strtol(s + 1, (char **)&s, 0);
         }
         if (*s == ',') s++;
     }
@@ -224,7 +226,8 @@ static void reset_memory(Device *d)
     default:
         d->memory_total[MEM_TRANSPUTER] = 4194304;
     }
-    memcpy(d->memory_free, d->memory_total, sizeof d->memory_free);
+    /* The runtime system that the boot file brings takes 1/64 of each memory. */
+    for (int m = 0; m < MEM_TYPES; m++) d->memory_free[m] = d->memory_total[m] - d->memory_total[m] / 64;
 }
 
 void clear_data(Device *d, int n)
@@ -259,6 +262,7 @@ EXPORT int32_t e_ADboot(char *file, int16_t number, int32_t board_size, int16_t 
     d->number = kept.number;
     d->connection = kept.connection;
     d->hardware_type = kept.hardware_type;
+    d->modules = kept.modules;
     d->keep = kept.keep;
     d->processor = code;
     reset_memory(d);

@@ -65,6 +65,7 @@ typedef struct {
 
 typedef struct {
     int number, connection, hardware_type, processor;
+    int32_t modules;
     Keep keep;
     long memory_total[MEM_TYPES], memory_free[MEM_TYPES];
     int32_t par[MAX_PAR + 1];
