@@ -257,6 +257,9 @@ Public Class ADbasicCompiler
     End Function
 
     Public Sub CreateMakefile(ByVal SrcFilename As String, ByVal ProcessOptions As ADbasicProcessOptions, ByVal MakeFilename As String)
+        ' One rule that runs the compiler as Compile does, with the same command line.
+        Dim command As String = """" & System.IO.Path.Combine(Me._CompilerPath, Me._CompilerFilename) & """ " & String.Join(" ", CreateCommandLineArguments(SrcFilename, ProcessOptions).ToArray)
+        System.IO.File.WriteAllText(MakeFilename, "all:" & vbLf & vbTab & command & vbLf)
     End Sub
 
     Public ReadOnly Property HelpText() As String Implements Compiler.HelpText

@@ -330,6 +330,8 @@ EXPORT int16_t e_ADBload(char *file, int16_t number, int16_t msg, int32_t *err)
     native_path(file, p, sizeof p);
     FILE *f = fopen(p, "rb");
     if (!f) { *err = ERR_PROCESS_FILE; return 1; }
+    char header[512] = "";
+    if (!fgets(header, sizeof header, f)) header[0] = 0;
     fclose(f);
     /* The process number is the last character of the extension: 1..9, 0 for 10, A..F for 11..16. */
     int c = toupper((unsigned char)p[strlen(p) - 1]);
@@ -339,6 +341,14 @@ EXPORT int16_t e_ADBload(char *file, int16_t number, int16_t msg, int32_t *err)
     memset(pr, 0, sizeof *pr);
     pr->loaded = 1;
     pr->delay = ticks_per_second(d->processor) / 1000;
+    /* A process file of the compiler stand-in names its options in its first line. */
+    if (strstr(header, "ADbasic stand-in process:"))
+        for (char *o = strchr(header, '/'); o; o = strchr(o + 1, '/')) {
+            if (!strncmp(o, "/PD", 3)) pr->delay = atoi(o + 3);
+            else if (!strncmp(o, "/EE", 3)) pr->external = 1;
+            else if (!strncmp(o, "/PL", 3) && (isdigit((unsigned char)o[3]) || o[3] == '-')) pr->level = atoi(o + 3);
+            else if (!strncmp(o, "/PL", 3)) pr->low_priority = 1;
+        }
     const char *base = strrchr(p, '/') ? strrchr(p, '/') + 1 : p;
     snprintf(pr->name, sizeof pr->name, "%s", base);
     return 0;
@@ -413,9 +423,14 @@ static int32_t memory_word(Device *d, int32_t address)
     for (int n = 1; n <= MAX_PROCESS; n++) {
         int32_t a = process_address(d, n);
         if (address >= a && address < a + 0x1000 && d->process[n].loaded) {
-            int i = address - a;
-            /* Word 3 marks a timer-triggered process (0 on T11); the priority word is 0 for high. */
-            if (i == 3) return d->processor == 1011 ? 0 : 1;
+            Process *p = &d->process[n];
+            int i = address - a, t12 = d->processor == 1012 || d->processor == 10121;
+            int priority = t12 ? 21 : d->processor == 1011 ? 24 : 15, level = t12 ? 22 : d->processor == 1011 ? 25 : 21;
+            /* Word 3 tells the trigger (on T11 non-zero for external, elsewhere zero), T12 also word 5. */
+            if (i == 3) return d->processor == 1011 ? p->external : !p->external;
+            if (i == 5 && t12) return p->external;
+            if (i == priority) return p->low_priority;
+            if (i == level) return p->level;
             return 0;
         }
     }

@@ -40,7 +40,7 @@ typedef struct {
 } Data;
 
 typedef struct {
-    int loaded, running, delay, debug_code, used_stack;
+    int loaded, running, delay, debug_code, used_stack, external, low_priority, level;
     char name[128];
 } Process;
 
