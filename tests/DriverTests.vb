@@ -175,3 +175,32 @@ Public Class DriverTests
     End Sub
 
 End Class
+
+Public Class BootloaderTests
+
+    <Fact>
+    Public Sub TheBootloaderProgramsTheFlashAndReadsItBack()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "standin-boot.bin")
+        Dim bytes As Byte() = {1, 2, 3, 4, 5, 6, 7, 8}
+        IO.File.WriteAllBytes(file, bytes)
+        Dim folder As String = Directory.GetCurrentDirectory()
+        ' The bootloader's process file is looked for in the current folder.
+        Directory.SetCurrentDirectory(Environment.GetEnvironmentVariable("STUBS"))
+        Try
+            Dim loader = New AlreViaSystem(1).Bootloader(ProcessorType.T12_1)
+            Dim content As New BootloaderInterface.BootloaderContent() With {.Enabled = True, .ReadBackAllowed = True}
+            content.BootloaderItems(0).Filename = file
+            loader.Program(content)
+            loader.Enable(True)
+            Assert.True(loader.GetBootloaderAvailable())
+            Dim back = loader.Readback(True)
+            Assert.Equal(file, back.BootloaderItems(0).Filename)
+            Assert.Equal(bytes, back.BootloaderItems(0).Binfile)
+            Assert.Equal(IO.File.GetLastWriteTime(file), back.BootloaderItems(0).LastWriteTime)
+            Assert.Equal("", back.BootloaderItems(1).Filename)
+        Finally
+            Directory.SetCurrentDirectory(folder)
+        End Try
+    End Sub
+
+End Class

@@ -7,6 +7,15 @@ Imports AlreVia.Driver
 Public Class WindowsTests
 
     <Fact>
+    Public Sub TheExtensionsOfEachTypeTheBootDialogOffersAreLoaded()
+        Using controller As New AlreViaController()
+            Dim types = controller.Erweiterungen.Select(Function(e) e.AlreViaSystemType).Distinct()
+            Assert.Equal(New AlreViaSystemType() {AlreViaSystemType.GoldII, AlreViaSystemType.GoldRevB, AlreViaSystemType.GoldIII, AlreViaSystemType.Light16RevB, AlreViaSystemType.XA20RevA}, types.ToArray())
+            Assert.All(controller.Erweiterungen, Sub(e) Assert.False(e.Installiert))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ManagingExtensionsRebuildsTheMainWindow()
         Using form = Started(AlreViaSystemType.GoldII)
             Dim manage As ErweiterungenVerwaltenForm = GetMember(form, "erweiterungenVerwaltenFenster")

@@ -7,7 +7,9 @@
  * set to output, counter n counts digital outputs 2n-2 (A/CLK) and 2n-1 (B/DIR) and clears on
  * output 16+n-1 (CLR), the XA20 comparators compare the inputs with the 12-bit outputs 3 and 4.
  * Calibration moves each requested state on as ADtest's calibration form waits for it and keeps its
- * results in the device's EEPROM. Every value is computed on each call from what the program wrote.
+ * results in the device's EEPROM. The bootloader process that BootloaderT121 loads into slot 14
+ * programs the device's flash and reads it back through Data 224. Every value is computed on each
+ * call from what the program wrote.
  */
 #include "alrevia.h"
 
@@ -240,6 +242,41 @@ static int calibration_step(Device *d, int state)
     }
 }
 
+/* ---------------------------------------------------------------- the bootloader process */
+
+/* Data 224 as BootloaderT121 reads it: globals 1 to 10, then the flash from element 100 on. */
+enum { B_STATE = 1, B_MAX_SECTOR, B_VERSION, B_MAGIC, B_CURRENT_SECTOR, B_SECTOR_SIZE, B_FLASH_SIZE,
+       B_TABLE_LENGTH, B_TABLE_START, B_AVAILABLE, B_FLASH = 100, D_BOOTLOADER = 224 };
+enum { IDLE = 1, START_WRITE, START_READ_INFO, START_READ_ALL, START_DISABLE, START_ENABLE, START_DETECT };
+#define FLASH_BYTES 10616832
+#define FLASH_INTS (FLASH_BYTES / 4)
+#define TABLE_INTS (65536 / 4)
+
+static void bootloader_started(Device *d)
+{
+    if (create_data(d, D_BOOTLOADER, 0, B_FLASH + FLASH_INTS + 1, 0, T_INT32)) return;
+    if (!d->keep.flash) d->keep.flash = calloc(FLASH_INTS, sizeof(int32_t));
+    static const int32_t globals[] = {0, IDLE, 0, 9, 1559370273, 0, 65536, FLASH_BYTES, 11, B_FLASH, 1};
+    for (int i = B_STATE; i <= B_AVAILABLE; i++) put(d, D_BOOTLOADER, i, globals[i]);
+    d->adtest.bootloader = 1;
+}
+
+static void bootloader_step(Device *d)
+{
+    int state = get(d, D_BOOTLOADER, B_STATE), count = 0, to_flash = state == START_WRITE;
+    if (state == START_WRITE) count = get(d, D_BOOTLOADER, B_MAX_SECTOR) / 4;
+    else if (state == START_READ_INFO) count = TABLE_INTS;
+    else if (state == START_READ_ALL) count = FLASH_INTS;
+    else if (state < START_DISABLE || state > START_DETECT) return;
+    if (count > FLASH_INTS) count = FLASH_INTS;
+    for (int i = 0; i < count; i++) {
+        if (to_flash) d->keep.flash[i] = get(d, D_BOOTLOADER, B_FLASH + i);
+        else put(d, D_BOOTLOADER, B_FLASH + i, d->keep.flash[i]);
+    }
+    put(d, D_BOOTLOADER, B_CURRENT_SECTOR, count * 4);
+    put(d, D_BOOTLOADER, B_STATE, IDLE);
+}
+
 /* ---------------------------------------------------------------- the process */
 
 static int type_of_process(const char *name)
@@ -254,10 +291,13 @@ static int type_of_process(const char *name)
 
 void adtest_process_started(Device *d, int n)
 {
+    if (n == 14 && !strcasecmp(d->process[n].name, "AlreVia-X-Bootloader.TC1D")) bootloader_started(d);
     int type = n == 11 ? type_of_process(d->process[n].name) : 0;
     if (!type) return;
     Adtest *a = &d->adtest;
+    int bootloader = a->bootloader;
     memset(a, 0, sizeof *a);
+    a->bootloader = bootloader;
     a->system_type = type;
     a->eeprom_length = type == GOLD_II ? 72 : type == XA20 ? 60 : 0;
     int32_t err = 0;
@@ -298,6 +338,7 @@ static int processes_watch(Device *d)
 void adtest_step(Device *d)
 {
     Adtest *a = &d->adtest;
+    if (a->bootloader && d->process[14].running) bootloader_step(d);
     if (!a->active || !d->process[11].running) return;
     switch (d->par[P_STATE]) {
     case S_RUN_INIT: d->par[P_STATE] = S_RUN; break;

@@ -47,16 +47,17 @@ typedef struct {
 #define EEPROM_SIZE 72
 
 /* What the device keeps across boots: its calibration EEPROM with the date of the last calibration
- * (day, month, year, source 1 user / 2 factory). */
+ * (day, month, year, source 1 user / 2 factory), and the flash that the bootloader process programs. */
 typedef struct {
     int eeprom_written;
     int32_t eeprom[EEPROM_SIZE + 1];
     int32_t cal_date[5];
+    int32_t *flash;
 } Keep;
 
 /* State of the ADtest device processes that the stand-in plays (adtest.c). */
 typedef struct {
-    int active, system_type, eeprom_length, last_cal_state;
+    int active, system_type, eeprom_length, last_cal_state, bootloader;
     int32_t last_dout;
     int32_t counter[8];
     double edge_time[32][2], period[32], high[32];
