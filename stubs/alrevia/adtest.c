@@ -13,7 +13,6 @@
  */
 #include "alrevia.h"
 
-#include <ctype.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -150,12 +149,11 @@ static void update_inputs(Device *d)
 static void record_edge(Adtest *a, int line, int level, double t)
 {
     if (level) {
-        if (a->edge_time[line][1] > 0) a->period[line] = t - a->edge_time[line][1];
-        a->edge_time[line][1] = t;
-    } else if (a->edge_time[line][1] > 0) {
-        a->high[line] = t - a->edge_time[line][1];
+        if (a->rise_time[line] > 0) a->period[line] = t - a->rise_time[line];
+        a->rise_time[line] = t;
+    } else if (a->rise_time[line] > 0) {
+        a->high[line] = t - a->rise_time[line];
     }
-    a->edge_time[line][0] = t;
 }
 
 static void update_counters(Device *d)
@@ -179,7 +177,7 @@ static void update_counters(Device *d)
         if ((mode & 32) && !(old >> lclr & 1) && (dout >> lclr & 1) && !(mode & 16)) a->counter[n] = 0;
         put(d, D_CNT, n, a->counter[n]);
         int pwm = mode & 128 ? lb : mode & 256 ? lclr : la;
-        double period = t - a->edge_time[pwm][1] > 10 ? 0 : a->period[pwm];
+        double period = t - a->rise_time[pwm] > 10 ? 0 : a->period[pwm];
         double high = mode & 64 ? period - a->high[pwm] : a->high[pwm];
         float values[3] = {(float)(period > 0 ? 1 / period : 0), (float)(period > 0 ? 100 * high / period : 0), 0};
         if (!(mode & 1) && !(mode & 384)) values[2] = values[0];

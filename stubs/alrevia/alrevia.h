@@ -60,7 +60,7 @@ typedef struct {
     int active, system_type, eeprom_length, last_cal_state, bootloader;
     int32_t last_dout;
     int32_t counter[8];
-    double edge_time[32][2], period[32], high[32];
+    double rise_time[32], period[32], high[32];
     int32_t undo[EEPROM_SIZE + 1], undo_channel[EEPROM_SIZE + 1];
 } Adtest;
 
