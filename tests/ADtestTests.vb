@@ -93,12 +93,12 @@ Public Class ADtestIoTests
 
     <Fact>
     Public Sub ACounterCountsItsInputAndClears()
-        Using form = Started(AlreViaSystemType.GoldII)
+        Using form = Started(AlreViaSystemType.XA20RevA, 6)
             Dim counterForm As CounterForm = GetMember(form, "counterFenster")
-            Click(form.Dio32.DIO8Byte0.IoButtonOut.RichtungButton)
-            ClickSwitch(form.Dio32.DIO8Byte0.Kanal0)
-            ClickSwitch(form.Dio32.DIO8Byte0.Kanal0)
-            ClickSwitch(form.Dio32.DIO8Byte0.Kanal0)
+            Click(form.Dio8_Nibble0_XA20.IoButtonOut.RichtungButton)
+            ClickSwitch(form.Dio8_Nibble0_XA20.Kanal0)
+            ClickSwitch(form.Dio8_Nibble0_XA20.Kanal0)
+            ClickSwitch(form.Dio8_Nibble0_XA20.Kanal0)
             Tick(form.alreviaController)
             Assert.Equal("2", counterForm.Counter1.TBCntValue.Text)
             Click(counterForm.Counter1.BtnClear)

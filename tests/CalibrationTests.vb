@@ -3,7 +3,7 @@ Imports AlreVia.ADtest
 Imports AlreVia.Hilfsfunktionen
 
 ''' <summary>
-''' Calibration through the jobs that the calibration window hands to AlreViaController.
+''' Calibration through the calibration window and the jobs that it hands to AlreViaController.
 ''' </summary>
 Public Class CalibrationTests
 
@@ -43,56 +43,90 @@ Public Class CalibrationTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Opens the calibration window from its menu item and runs the user's steps while it is shown.
+    ''' A refused step shows a message box, which is answered so that the test fails instead of waiting.
+    ''' </summary>
+    Private Shared Sub Calibrate(form As HauptForm, menuItem As ToolStripMenuItem, steps As Action(Of CalibrationForm))
+        Dim window As CalibrationForm = GetMember(form, "kalibrierungFenster")
+        Dim failure As Exception = Nothing
+        AddHandler window.Shown, Sub()
+                                     Try
+                                         steps(window)
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                     window.Hide()
+                                 End Sub
+        Using answer As New Timer() With {.Interval = 200, .Enabled = True}
+            AddHandler answer.Tick, Sub() Application.OpenForms.OfType(Of Form)().Where(Function(open) open.Modal AndAlso open IsNot window).ToList().ForEach(Sub(box) box.Close())
+            menuItem.PerformClick()
+        End Using
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' The window's timer, polling the controller until the window waits for the user.
+    ''' </summary>
+    Private Shared Sub Poll(window As CalibrationForm)
+        For attempt = 1 To 10
+            If Not window.Timer1.Enabled Then Return
+            CallMember(window, "Timer1_Tick", Nothing, EventArgs.Empty)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The user types the measured voltage, if the step asks for one, and clicks Start or Next.
+    ''' </summary>
+    Private Shared Sub Press(window As CalibrationForm, Optional volts As String = Nothing)
+        If volts IsNot Nothing Then window.UInVoltsTextBox.Text = volts
+        Click(window.LeftButton)
+        Poll(window)
+    End Sub
+
     <Fact>
-    Public Sub AnOutputIsCalibratedStepByStep()
-        Using form = Started(AlreViaSystemType.GoldII)
-            Dim data As New CalibrationData() With {.Mode = CalibrationMode.Dac, .DacChannel = 2}
-            Job(form, data, CalibrationJob.SetMode)
-            Assert.Equal(CalibrationState.KalBereitFuerStartKanal, SetState(form, data, CalibrationState.KalStartInit))
-            Job(form, data, CalibrationJob.SetDacChannel)
-            Assert.Equal(CalibrationState.KalDacOffsetBestimmen, SetState(form, data, CalibrationState.KalStartKanalInit))
-            data.CalculateDacOffsetInDigits(0.01)
-            Job(form, data, CalibrationJob.SetOffset)
-            Assert.Equal(CalibrationState.KalDacGainMaxBestimmen, SetState(form, data, CalibrationState.KalDacOffsetSetzen))
-            Tick(form.alreviaController)
-            Assert.Equal(10.0, form.Ain.AinKanal2.Voltage, 2)
-            data.CalculateDacGainMax(10, 10.1)
-            Assert.Equal(CalibrationState.KalDacGainMinBestimmen, SetState(form, data, CalibrationState.KalDacGainMinInit))
-            data.CalculateDacGainMin(-10, -10.1)
-            data.CalculateDacGainInDigits()
-            Job(form, data, CalibrationJob.SetGain)
-            Assert.Equal(CalibrationState.KalFertig, SetState(form, data, CalibrationState.KalDacGainSetzen))
-            Dim core = Job(form, New CalibrationData(), CalibrationJob.GetCalibrationCoreData).CalibrationCoreData.Data
-            Assert.Equal({-33, 32443}, {core(2), core(3)})
-            Assert.Equal(CalibrationState.KalFertig, SetState(form, data, CalibrationState.KalUndoAlle))
-            core = Job(form, New CalibrationData(), CalibrationJob.GetCalibrationCoreData).CalibrationCoreData.Data
-            Assert.Equal({0, 32767}, {core(2), core(3)})
+    Public Sub AnOutputIsCalibratedThroughTheWindow()
+        Using form = Started(AlreViaSystemType.XA20RevA, 7)
+            Calibrate(form, form.AnalogOutputsToolStripMenuItem,
+                      Sub(window)
+                          Poll(window)
+                          Press(window)
+                          For Each stepText In {"0V.", "9.375V.", "-9.375V."}
+                              Assert.EndsWith(stepText, window.StepDiscriptionLabel.Text)
+                              ' The user measures DAC 1 on analog input 1, which the stand-in wires to it.
+                              Tick(form.alreviaController)
+                              Press(window, form.Ain.AinKanal1.SpannungTextBox.Text)
+                          Next
+                          Assert.Equal("Finished calibrating DAC channel 1.", window.StepDiscriptionLabel.Text)
+                      End Sub)
         End Using
     End Sub
 
     <Fact>
-    Public Sub AnInputIsCalibratedFromItsMeasurements()
+    Public Sub AnInputIsCalibratedThroughTheWindow()
+        Dim source As String = Environment.GetEnvironmentVariable("ALREVIA_SOURCE")
         Using form = Started(AlreViaSystemType.GoldII)
-            form.alreviaController.SetAnalogOutput(1, AioHelper.VoltageToDigits(0.1))
-            Dim data As New CalibrationData() With {.Mode = CalibrationMode.Adc, .AdcNumber = 1, .PgaGain = 1}
-            Job(form, data, CalibrationJob.SetMode)
-            SetState(form, data, CalibrationState.KalStartInit)
-            Job(form, data, CalibrationJob.SetAdcNumber)
-            Assert.Equal(CalibrationState.KalAdcOffsetUserInput, SetState(form, data, CalibrationState.KalStartKanalInit))
-            Assert.Equal(CalibrationState.KalAdcOffsetCalculate, SetState(form, data, CalibrationState.KalAdcOffsetMeasure))
-            Tick(form.alreviaController)
-            Dim before As Integer = form.Ain.AinKanal1.ValueInDigits
-            Job(form, data, CalibrationJob.GetValues)
-            Assert.Equal(100, data.Values.Length)
-            Assert.Equal(before, data.Values(0))
-            data.UserInputInDigits = Tools.VoltToDigit(0.105, 18, 1)
-            data.CalculateAdcOffset()
-            Assert.True(data.AdcOffsetOk())
-            Job(form, data, CalibrationJob.SetOffset)
-            Assert.Equal(CalibrationState.KalAdcGainMaxUserInput, SetState(form, data, CalibrationState.KalAdcOffsetSet))
-            Tick(form.alreviaController)
-            Assert.Equal(before + data.OffsetInDigits, form.Ain.AinKanal1.ValueInDigits)
-            SetState(form, data, CalibrationState.KalUndoKanal)
+            Try
+                Calibrate(form, form.AnalogInputsToolStripMenuItem,
+                          Sub(window)
+                              Dim before As Integer = form.Ain.AinKanal1.ValueInDigits
+                              File.WriteAllText(source, "1 0")
+                              Poll(window)
+                              Press(window)
+                              Press(window, "0.0012")
+                              File.WriteAllText(source, "1 9.375")
+                              Press(window, "9.38")
+                              File.WriteAllText(source, "1 -9.375")
+                              Press(window, "-9.37")
+                              Assert.Equal("Finished calibrating ADC1 for PGA-Gain 1.", window.StepDiscriptionLabel.Text)
+                              File.WriteAllText(source, "1 0")
+                              Tick(form.alreviaController)
+                              ' 0.0012 V typed where the ADC measured 0 V: an offset of 16 digits of 18 bits.
+                              Assert.Equal(before + 16, form.Ain.AinKanal1.ValueInDigits)
+                          End Sub)
+            Finally
+                File.Delete(source)
+            End Try
         End Using
     End Sub
 

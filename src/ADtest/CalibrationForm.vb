@@ -589,9 +589,9 @@ Partial Public Class CalibrationForm
                     Case CalibrationState.KalAdcOffsetUserInput
                         If ParseUserInputVoltage(UserInputOffsetRatedValueInVolt, UserInputOffsetMarginInVolt, calibrationData.PgaGain, adcOffsetInVolt) Then
                             Select Case calibrationData.CalibrationCoreData.AlreViaSystemType
-                                Case AlreViaSystemType.XA20RevA
+                                Case AlreViaSystemType.XA20RevA, AlreViaSystemType.GoldII
                                     'Muss nod20-Bits gerechnet werden, da AlreViaController das brauch.
-                                    'XA20revA hat AlreVia-Gold-II, der intern mit 18 Bits rechnet.
+                                    'GoldII und XA20revA (mit AlreVia-Gold-II) rechnen intern mit 18 Bits.
                                     calibrationData.UserInputInDigits = Tools.VoltToDigit(adcOffsetInVolt, calibrationResultNod20.Bit18, calibrationData.PgaGain)
                             End Select
                             SetState(CalibrationState.KalAdcOffsetMeasure)

@@ -4,12 +4,15 @@
  * Part of the device stand-in (alrevia.c), not the real process. Once the ADtest process is started
  * in slot 11 the device answers ADtest's handshake and runs its I/O on the stand-in's wiring:
  * analog output c drives analog inputs c and c + 8, digital outputs read back on the inputs of ports
- * set to output, counter n counts digital outputs 2n-2 (A/CLK) and 2n-1 (B/DIR) and clears on
- * output 16+n-1 (CLR), the XA20 comparators compare the inputs with the 12-bit outputs 3 and 4.
- * Calibration moves each requested state on as ADtest's calibration form waits for it and keeps its
- * results in the device's EEPROM. The bootloader process that BootloaderT121 loads into slot 14
- * programs the device's flash and reads it back through Data 224. Every value is computed on each
- * call from what the program wrote.
+ * set to output, counter n (1 to 4) counts the XA20 window's outputs DIO(32+2n-2) (A/CLK) and
+ * DIO(32+2n-1) (B/DIR) and clears on DIO40 (CLR/LATCH), the XA20 comparators compare the inputs with
+ * the 12-bit outputs 3 and 4. An external voltage source replaces the loopback of the inputs it
+ * names: ALREVIA_SOURCE names a text file of lines "input volts" (e.g. "1 9.375"), read on every
+ * step; no file or no line keeps the loopback. Calibration moves each requested state on as ADtest's
+ * calibration form waits for it, drives a DAC under calibration to the voltage the form announces
+ * (0 V, +9.375 V, -9.375 V) and keeps its results in the device's EEPROM. The bootloader process
+ * that BootloaderT121 loads into slot 14 programs the device's flash and reads it back through
+ * Data 224. Every value is computed on each call from what the program wrote.
  */
 #include "alrevia.h"
 
@@ -84,14 +87,14 @@ static int adc_bits(Device *d) { int t = d->adtest.system_type; return t == GOLD
 
 static int cal_state(Device *d) { return d->par[P_CAL_STATE]; }
 
-/* Output digits after the DAC calibration; while a DAC is being calibrated it drives the raw test
- * value of the step. */
+/* Output digits after the DAC calibration; while a DAC is being calibrated it drives the raw value
+ * of the step's voltage: 0 V, +9.375 V, -9.375 V. */
 static double dac_digits(Device *d, int channel)
 {
     if (channel == d->par[P_CAL_CHANNEL]) {
         if (cal_state(d) == K_DAC_OFFSET) return 32768;
-        if (cal_state(d) == K_DAC_MAX) return 65535;
-        if (cal_state(d) == K_DAC_MIN) return 0;
+        if (cal_state(d) == K_DAC_MAX) return 32768 + 30720;
+        if (cal_state(d) == K_DAC_MIN) return 32768 - 30720;
     }
     double raw = get(d, D_OUTPUT, channel);
     return 32768 + (raw - 32768) * eeprom(d, dac_slot(channel) + 1, DAC_GAIN_ONE) / DAC_GAIN_ONE + eeprom(d, dac_slot(channel), 0);
@@ -101,10 +104,25 @@ static double volt(Device *d, int channel) { return (dac_digits(d, channel) - 32
 
 static int adc_of_input(Device *d, int input) { return d->adtest.system_type == XA20 ? input : (input - 1) % 2 + 1; }
 
-/* 18-bit reading of an analog input without calibration: the ADC sees its output times the gain. */
+/* Reads the external voltage source (ALREVIA_SOURCE) into the inputs it names. */
+static void read_source(Adtest *a)
+{
+    memset(a->sourced, 0, sizeof a->sourced);
+    const char *name = getenv("ALREVIA_SOURCE");
+    FILE *f = name ? fopen(name, "r") : NULL;
+    int input;
+    double v;
+    while (f && fscanf(f, "%d %lf", &input, &v) == 2)
+        if (input >= 1 && input <= 16) a->sourced[input] = 1, a->source[input] = v;
+    if (f) fclose(f);
+}
+
+/* 18-bit reading of an analog input without calibration: the ADC sees its source or output times
+ * the gain. */
 static double raw18(Device *d, int input)
 {
-    double v = volt(d, (input - 1) % 8 + 1) * (1 << (get(d, D_CONFIG, C_PGA) & 3));
+    Adtest *a = &d->adtest;
+    double v = (a->sourced[input] ? a->source[input] : volt(d, (input - 1) % 8 + 1)) * (1 << (get(d, D_CONFIG, C_PGA) & 3));
     if (v > 10) v = 10;
     if (v < -10) v = -10;
     double digits = (v + 10) / 20 * 262144;
@@ -159,12 +177,12 @@ static void record_edge(Adtest *a, int line, int level, double t)
 static void update_counters(Device *d)
 {
     Adtest *a = &d->adtest;
-    int32_t dout = get(d, D_OUTPUT, 9), old = a->last_dout;
+    int32_t dout = get(d, D_OUTPUT, 10), old = a->last_dout;
     double t = now();
     for (int line = 0; line < 32; line++)
         if ((dout ^ old) >> line & 1) record_edge(a, line, dout >> line & 1, t);
-    for (int n = 1; n <= 7; n++) {
-        int mode = get(d, D_CONFIG, C_CNT1 + n - 1), la = 2 * n - 2, lb = la + 1, lclr = 15 + n;
+    for (int n = 1; n <= 4; n++) {
+        int mode = get(d, D_CONFIG, C_CNT1 + n - 1), la = 2 * n - 2, lb = la + 1, lclr = 8;
         int a0 = (old >> la & 1) ^ !!(mode & 4), a1 = (dout >> la & 1) ^ !!(mode & 4);
         int b0 = (old >> lb & 1) ^ !!(mode & 8), b1 = (dout >> lb & 1) ^ !!(mode & 8);
         if (mode & 1) {
@@ -347,6 +365,7 @@ void adtest_step(Device *d)
         break;
     }
     put(d, D_CONFIG, C_WATCH, processes_watch(d));
+    read_source(a);
     if (a->eeprom_length && cal_state(d) != a->last_cal_state) d->par[P_CAL_STATE] = calibration_step(d, cal_state(d));
     a->last_cal_state = cal_state(d);
     update_counters(d);

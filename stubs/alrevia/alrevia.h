@@ -61,6 +61,8 @@ typedef struct {
     int32_t last_dout;
     int32_t counter[8];
     double rise_time[32], period[32], high[32];
+    int sourced[17];
+    double source[17];
     int32_t undo[EEPROM_SIZE + 1], undo_channel[EEPROM_SIZE + 1];
 } Adtest;
 
