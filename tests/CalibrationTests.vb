@@ -123,6 +123,12 @@ Public Class CalibrationTests
                               Tick(form.alreviaController)
                               ' 0.0012 V typed where the ADC measured 0 V: an offset of 16 digits of 18 bits.
                               Assert.Equal(before + 16, form.Ain.AinKanal1.ValueInDigits)
+                              ' Continue, then Undo All: the device is left as the test found it.
+                              Press(window)
+                              Click(window.UndoAllButton)
+                              Poll(window)
+                              Tick(form.alreviaController)
+                              Assert.Equal(before, form.Ain.AinKanal1.ValueInDigits)
                           End Sub)
             Finally
                 File.Delete(source)
