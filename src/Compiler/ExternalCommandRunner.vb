@@ -63,6 +63,8 @@ Namespace Compiler
 				myProcess.Kill()
 				Return -1
 			End If
+			' Waits until the asynchronous readers have taken the last lines of the exited process.
+			myProcess.WaitForExit()
 
 			Stdout = stdOutBuilder.ToString
 			StdErr = stdErrBuilder.ToString
