@@ -32,6 +32,18 @@ Public Class ControllerTests
     End Sub
 
     <Fact>
+    Public Sub TheDriversRestrictedModeIsReported()
+        Assert.False(AlreViaController.AlreviaRestrictedModeEnabled())
+        Dim path As String = "SYSTEM\CurrentControlSet\Services\Felix"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(path).SetValue("Word", "1")
+        Try
+            Assert.True(AlreViaController.AlreviaRestrictedModeEnabled())
+        Finally
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(path)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnotherProcessOnTheDeviceStopsPolling()
         Using controller As New AlreViaController()
             Dim connected, processesNotOk As Boolean

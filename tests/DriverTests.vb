@@ -25,7 +25,7 @@ Public Class DriverTests
 
     <Fact>
     Public Sub TheDeviceListHoldsTheConfiguredDevices()
-        Assert.Equal({1, 2, 3, 4, 5, 6, 7}, AlreViaSystem.ConfiguredDevices)
+        Assert.Equal({1, 2, 3, 4, 5, 6, 7, 8}, AlreViaSystem.ConfiguredDevices)
         Assert.Equal(DeviceConnectionType.TcpIP, ADtools.DeviceComboBox.GetConnectionType(2))
         Dim ip As String = ""
         Assert.Equal({2, 0, 0, 0, 0, 2}, New AlreViaSystem(2).GetMacAddress(ip).Select(Function(b) CInt(b)))

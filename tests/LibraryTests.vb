@@ -76,7 +76,7 @@ Public Class LibraryTests
     Public Sub TheDesignTimeEditorReturnsThePickedDevice()
         Dim system As New AlreViaSystem(1)
         Dim editor = CType(TypeDescriptor.GetProperties(system)("DeviceNumber").GetEditor(GetType(UITypeEditor)), UITypeEditor)
-        Assert.Equal(7, editor.EditValue(Nothing, New DesignerHost(), 1))
+        Assert.Equal(8, editor.EditValue(Nothing, New DesignerHost(), 1))
     End Sub
 
     ''' <summary>

@@ -44,6 +44,14 @@ Public Class WindowsTests
     End Sub
 
     <Fact>
+    Public Sub AGoldIIInstallsTheCanExtensionsItReports()
+        Using form = Started(AlreViaSystemType.GoldII, 8)
+            Dim installed = form.alreviaController.Erweiterungen.Where(Function(e) e.Installiert).Select(Function(e) e.Typ)
+            Assert.Equal({ErweiterungsTyp.GoldIICan, ErweiterungsTyp.GoldIICanType, ErweiterungsTyp.GoldIICanLS}, installed.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsTheProgramsAttributes()
         Using form = NewMainForm(), about As New About(form, " BETA")
             about.Show()
@@ -73,6 +81,7 @@ Public Class WindowsTests
         Dim form = Started(AlreViaSystemType.GoldII)
         Assert.True(New AlreViaSystem(1).Datas(2).Exists)
         form.Close()
+        Assert.False(DirectCast(GetMember(form.alreviaController, "alreviaTimer"), Timer).Enabled)
         Assert.False(New AlreViaSystem(1).Datas(2).Exists)
         Assert.Equal(CommunicationState.Ok, New AlreViaSystem(1).TestCommunication())
     End Sub

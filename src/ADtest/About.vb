@@ -50,7 +50,7 @@ Public Class About
     Private Sub panTop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panTop.Paint
 
         'dünner waagerechter Strich am unteren Rand des oberen Panels ab der Left-Koord des Description-Labels
-        e.Graphics.DrawLine(New Pen(Color.Black), Me.labDescription.Location.X, Me.panTop.Height - 1, Me.Width - 20, Me.panTop.Height - 1)
+        e.Graphics.DrawLine(Pens.Black, Me.labDescription.Location.X, Me.panTop.Height - 1, Me.Width - 20, Me.panTop.Height - 1)
 
     End Sub
 

@@ -123,7 +123,7 @@ Public Class AlreViaController
                                     If (alreviaKonfigErw And 64) = 0 Then
                                         alreviaKonfigErw += 512
                                     Else
-                                        alreviaKonfigErw += 1048
+                                        alreviaKonfigErw += 1024
                                     End If
                                 End If
                             Case AlreViaSystemType.Light16RevA, AlreViaSystemType.Light16RevB
@@ -768,7 +768,7 @@ Public Class AlreViaController
 #End Region
 #Region "Logging und Fehlerbehandlung"
     Private Shared Sub AlreViaExceptionLogEintrag(ex As Driver.AlreViaSystemException)
-        EintragInsErrorLog(ex.ToString, "AlreVia")
+        EintragInsErrorLog("AlreVia", ex.ToString)
     End Sub
     Friend Shared Sub EintragInsErrorLog(ByVal typ As String, ByVal beschreibung As String)
         ' Entries are only written when the LogErrors setting is on. Each entry is appended to the
@@ -810,7 +810,7 @@ Public Class AlreViaController
     ''' </summary>
     Friend Shared Function AlreviaRestrictedModeEnabled() As Boolean
         Dim AlreviaRestrictedMode As Boolean = False
-        Dim Sch As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("ySYSTEM\CurrentControlSet\Services\Felix")
+        Dim Sch As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\Felix")
         If Not IsNothing(Sch) Then ' Registry Daten können fehlen, wenn z.B. der AlreVia-Trieber nicht korrekt installiert wurde
             Try
                 Dim WordValue As Object = Sch.GetValue("Word", Nothing)
@@ -929,6 +929,7 @@ Public Class AlreViaController
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not disposedValue Then
             If disposing Then
+                alreviaTimer.Dispose()
                 alreviaSystem.Dispose()
             End If
         End If

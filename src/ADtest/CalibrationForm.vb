@@ -139,12 +139,12 @@ Partial Public Class CalibrationForm
                 RaiseEvent CalibrationWriteToFileFinished()
             Case CalibrationMode.RestoreFromFile
                 If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    If errorFromAlreViaController Then
-                        Exit Select
-                    End If
                     Try
                         Me.calibrationData.CalibrationCoreData = CalibrationCoreData.Import(OpenFileDialog1.FileName)
                         DoJob(CalibrationJob.SetCalibrationCoreData)
+                        If errorFromAlreViaController Then
+                            Exit Select
+                        End If
                         ' Valid data leaves through Exit Select. The form then waits for
                         ' KalFertig, and StateMachineKalFertig shows the success message, switches
                         ' off and raises the finished event. Invalid data falls through to

@@ -73,7 +73,7 @@ Partial Public Class ErweiterungAnzeige
         With erweiterung
             .Installiert = Me.InstalliertCheckBox.Checked
             If .Installiert Then
-                If .AlreViaSystemType = AlreViaSystemType.GoldRevB OrElse _
+                If .AlreViaSystemType = AlreViaSystemType.GoldRevA OrElse _
                     .AlreViaSystemType = AlreViaSystemType.GoldRevB Then
                     If .Typ = ErweiterungsTyp.GoldIIDA4 OrElse _
                        .Typ = ErweiterungsTyp.GoldIIDA8 Then
@@ -90,7 +90,7 @@ Partial Public Class ErweiterungAnzeige
     ''' </summary>
     Friend Sub CheckGoldCanPlausibilitaet(ByVal andereAnzeige As ErweiterungAnzeige)
         With erweiterung
-            If .AlreViaSystemType = AlreViaSystemType.GoldRevB OrElse _
+            If .AlreViaSystemType = AlreViaSystemType.GoldRevA OrElse _
                 .AlreViaSystemType = AlreViaSystemType.GoldRevB Then
                 If .Typ = ErweiterungsTyp.GoldIIDA4 OrElse _
                    .Typ = ErweiterungsTyp.GoldIIDA8 Then

@@ -17,7 +17,7 @@ Public Enum ErweiterungsTyp
     GoldIIProfibus = &H80% 'Nur zum Upgraden auf GoldII
     GoldIIDeviceNet = &H100% 'Nur zum Upgraden auf GoldII
     GoldIICanHS = &H200% 'Nur zum Upgraden auf GoldII
-    GoldIICanLS = 1048 'Nur zum Upgraden auf GoldII
+    GoldIICanLS = &H400% 'Nur zum Upgraden auf GoldII
 
     GoldCanHS = &H1%
     GoldCanLS = &H2%

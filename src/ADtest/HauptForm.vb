@@ -29,11 +29,12 @@ Public Class HauptForm
     ''' SetAdcMenu and AdcInit walk them.
     ''' </summary>
     Private Sub Haupt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call CheckIfAlreviaRestrictedModeIsEnabled()
         Call InstanzenErzeugen()
         Call CreateAdcToolStripMenuItems()
         Call SetGui()
         Call CenterToScreen()
+        ' Last, because its Application.Exit closes the form, whose FormClosing needs the controller.
+        Call CheckIfAlreviaRestrictedModeIsEnabled()
     End Sub
 
     Private Sub InstanzenErzeugen()
@@ -742,8 +743,9 @@ Public Class HauptForm
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim aboutDialog As New About(Me, String.Empty)
-        aboutDialog.ShowDialog()
+        Using aboutDialog As New About(Me, String.Empty)
+            aboutDialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub SystemInfoToolStripMenuItem1_Click(ByVal sender As Object,
