@@ -34,42 +34,45 @@ Namespace Compiler
 		Optional ByVal Timeout As Integer = 10000 _
 			) As Integer
 
-			Dim myProcess As New System.Diagnostics.Process
+			stdOutBuilder.Clear()
+			stdErrBuilder.Clear()
+			Using myProcess As New System.Diagnostics.Process
 
-			If WorkingDirectory <> "" Then
-				myProcess.StartInfo.WorkingDirectory = WorkingDirectory
-			End If
-			myProcess.StartInfo.FileName = Filename
-			myProcess.StartInfo.Arguments = Arguments
-			' Redirecting the output streams requires UseShellExecute to be False.
-			myProcess.StartInfo.UseShellExecute = False
-			myProcess.StartInfo.CreateNoWindow = True
-			myProcess.StartInfo.RedirectStandardOutput = True
-			myProcess.StartInfo.RedirectStandardError = True
+				If WorkingDirectory <> "" Then
+					myProcess.StartInfo.WorkingDirectory = WorkingDirectory
+				End If
+				myProcess.StartInfo.FileName = Filename
+				myProcess.StartInfo.Arguments = Arguments
+				' Redirecting the output streams requires UseShellExecute to be False.
+				myProcess.StartInfo.UseShellExecute = False
+				myProcess.StartInfo.CreateNoWindow = True
+				myProcess.StartInfo.RedirectStandardOutput = True
+				myProcess.StartInfo.RedirectStandardError = True
 
-			AddHandler myProcess.OutputDataReceived, AddressOf stdOutHandler
-			AddHandler myProcess.ErrorDataReceived, AddressOf stdErrHandler
+				AddHandler myProcess.OutputDataReceived, AddressOf stdOutHandler
+				AddHandler myProcess.ErrorDataReceived, AddressOf stdErrHandler
 
-			myProcess.Start()
+				myProcess.Start()
 
-			' Both streams are read asynchronously. This stops a full pipe from blocking the child
-			' while WaitForExit is waiting.
-			myProcess.BeginOutputReadLine()
-			myProcess.BeginErrorReadLine()
+				' Both streams are read asynchronously. This stops a full pipe from blocking the child
+				' while WaitForExit is waiting.
+				myProcess.BeginOutputReadLine()
+				myProcess.BeginErrorReadLine()
 
-			' Timeout is in milliseconds. When it expires, the process is killed and -1 is
-			' returned, and Stdout and StdErr are left unassigned.
-			If Not myProcess.WaitForExit(Timeout) Then
-				myProcess.Kill()
-				Return -1
-			End If
-			' Waits until the asynchronous readers have taken the last lines of the exited process.
-			myProcess.WaitForExit()
+				' Timeout is in milliseconds. When it expires, the process is killed and -1 is
+				' returned, and Stdout and StdErr are left unassigned.
+				If Not myProcess.WaitForExit(Timeout) Then
+					myProcess.Kill()
+					Return -1
+				End If
+				' Waits until the asynchronous readers have taken the last lines of the exited process.
+				myProcess.WaitForExit()
 
-			Stdout = stdOutBuilder.ToString
-			StdErr = stdErrBuilder.ToString
+				Stdout = stdOutBuilder.ToString
+				StdErr = stdErrBuilder.ToString
 
-			Return myProcess.ExitCode
+				Return myProcess.ExitCode
+			End Using
 
 		End Function
 	End Class
