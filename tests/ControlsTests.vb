@@ -20,6 +20,10 @@ Public Class ControlsTests
         CallMember(dio8.Kanal0, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 7, 40, 0))
         Assert.False(raised)
         Assert.False(dio8.Kanal0.OutputValue)
+        dio8.InputValue = &H5A
+        CallMember(dio8.WertTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.False(raised)
+        Assert.Equal(0, dio8.OutputValue)
     End Sub
 
     <Fact>
@@ -68,6 +72,10 @@ Public Class ControlsTests
         Dim channel = ain.AinKanal1
         Assert.Equal((2.5).ToString("F5"), channel.SpannungTextBox.Text)
         Assert.Equal("49152", channel.DigitsLabel.Text)
+        Dim values = ain.ValuesInDigits
+        values(1) = 65536
+        ain.ValuesInDigits = values
+        Assert.Equal(65536, ain(2))
     End Sub
 
     <Fact>

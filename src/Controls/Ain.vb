@@ -117,7 +117,7 @@ Public Class Ain
     Property ValuesInDigits As Integer()
         ' Zugriff auf alle Werte
         Get
-            Dim Werte(kanaele.Count) As Integer
+            Dim Werte(kanaele.Count - 1) As Integer
             For i As Integer = 0 To kanaele.Count - 1
                 Werte(i) = kanaele.Item(i).ValueInDigits
             Next

@@ -266,6 +266,8 @@ Public Class Dio8
 
     Private Sub WertTextBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WertTextBox.Validating
         Dim z As Byte
+        ' In Input direction the box only shows the input value, which is no output to write.
+        If DataDirection = IOButton.DioDataDirection.Input Then Exit Sub
         ' MaxLength 2 limits input to at most FF; lowercase and single digits parse too.
         If (Byte.TryParse(WertTextBox.Text, NumberStyles.HexNumber, CultureInfo.CurrentCulture, z)) Then
             ' The setter rewrites the text in normalised form, e.g. "a" becomes "0A".
