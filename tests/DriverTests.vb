@@ -119,6 +119,7 @@ Public Class DriverTests
         Assert.Throws(Of AlreViaSystemException)(Sub() text.SetAsString(New String("x"c, 21)))
         system.Datas(13).Create(TypeCode.Int32, 2, Data.CreateDataLocation.T11DM)
         Assert.Throws(Of AlreViaSystemException)(Function() system.Datas(13).GetAsString())
+        Assert.Throws(Of AlreViaSystemException)(Function() system.Datas(18).GetAsString())
     End Sub
 
     <Fact>
@@ -198,6 +199,10 @@ Public Class BootloaderTests
             Assert.Equal(bytes, back.BootloaderItems(0).Binfile)
             Assert.Equal(IO.File.GetLastWriteTime(file), back.BootloaderItems(0).LastWriteTime)
             Assert.Equal("", back.BootloaderItems(1).Filename)
+            content.BootloaderItems(0).Filename = ""
+            content.BootloaderItems(1).Filename = file
+            loader.Program(content)
+            Assert.True(loader.Readback(False).Enabled)
         Finally
             Directory.SetCurrentDirectory(folder)
         End Try

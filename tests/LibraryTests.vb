@@ -33,6 +33,9 @@ Public Class LibraryTests
         Assert.Null(Tools.CheckParameterLimit(1, 80))
         Assert.Null(Tools.CheckDataNumber(200))
         Assert.Null(Tools.CheckProcessNumber(15))
+        Dim list As New OneBasedList(Of Integer) From {1, 3}
+        list.Insert(2, 2)
+        Assert.Equal({1, 2, 3}, list)
     End Sub
 
     <Fact>

@@ -29,6 +29,7 @@ Namespace ADtools
 			' DropDownControl returns only after the drop-down closes, so DeviceNo now holds the
 			' user's final choice.
 			newValue = devNoEd.DeviceNo
+			devNoEd.Dispose()
 			Return newValue
 		End Function
 		''' <exclude />

@@ -206,22 +206,23 @@ Namespace ADtools
             End If
 
             Dim sdc As DeviceEntry = DirectCast(Items(e.Index), DeviceEntry)
+            Dim foreColorBrush As New System.Drawing.SolidBrush(ForeColor)
+            Dim transBitmap As ImageAttributes = New ImageAttributes
             Try
-                Dim br As Brush = New System.Drawing.SolidBrush(ForeColor)
+                Dim br As Brush = foreColorBrush
                 If IsDisabled Then
                     br = Brushes.Gray
                 Else
                     If isSelected Then br = SystemBrushes.HighlightText
                     ' White box behind the icon on enabled rows; disabled rows keep the plain
                     ' background.
-                    e.Graphics.FillRectangle(New SolidBrush(Color.White), New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, 30, 16))
+                    e.Graphics.FillRectangle(Brushes.White, New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, 30, 16))
                 End If
 
                 ' Device numbers are shown in hexadecimal, e.g. 10 as "A", starting at x=40 right
                 ' of the icon.
                 e.Graphics.DrawString(Hex(sdc.DeviceNumber), Font, br, 40, e.Bounds.Top + 2)
 
-                Dim transBitmap As ImageAttributes = New ImageAttributes
                 Dim units As GraphicsUnit = GraphicsUnit.Pixel
                 Dim bm As Image = Nothing
 
@@ -256,8 +257,12 @@ Namespace ADtools
                     Dim rect As Rectangle = New Rectangle(3, e.Bounds.Top + 1, bm.Width, bm.Height)
                     e.Graphics.DrawImage( _
                         bm, rect, 0.0F, 0.0F, CSng(bm.Width), CSng(bm.Height), units, transBitmap)
+                    ' The image list hands out a new copy of the image on each call.
+                    bm.Dispose()
                 End If
             Finally
+                foreColorBrush.Dispose()
+                transBitmap.Dispose()
             End Try
         End Sub
 #End Region

@@ -98,6 +98,7 @@ Public Class AlreViaSystemException
 
         Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
             MyBase.New(info, context)
+            _errorNumber = info.GetInt32("ErrorNumber")
         End Sub
 
         <SecurityPermission(SecurityAction.LinkDemand, Flags:=SecurityPermissionFlag.SerializationFormatter)> _

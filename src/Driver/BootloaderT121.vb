@@ -161,9 +161,9 @@ Public Class BootloaderT121
 
         For bi As Integer = 0 To bc.BootloaderItems.Length - 1
             If asInt32(bi * 128) > 0 Then
-                ' Only entry 0 decides Enabled, because Program leaves every entry inactive when
+                ' Any active entry means Enabled, because Program leaves every entry inactive when
                 ' Enabled is False.
-                If bi = 0 Then bc.Enabled = True
+                bc.Enabled = True
                 Dim startsector_bytes = asInt32(bi * 128 + PROC_TABLE_OFFSET_START_SECTOR)
                 bc.BootloaderItems(bi).FileSize = asInt32(bi * 128 + PROC_TABLE_OFFSET_LENGTH_BYTES)
                 ' Each active entry overwrites this, and all entries were written with the same
@@ -362,9 +362,9 @@ Public Class BootloaderT121
         If bytes.Length >= MAX_FILENAME_LENGTH Then
             pos = bytes.Length - MAX_FILENAME_LENGTH + 3
         End If
-        ' Skips non-ASCII bytes so the kept tail starts on an ASCII byte, not inside a multi-byte
-        ' UTF-8 sequence.
-        Do While (bytes(pos) > 127)
+        ' A cut name skips non-ASCII bytes so the kept tail starts on an ASCII byte, not inside a
+        ' multi-byte UTF-8 sequence.
+        Do While (pos > 0 AndAlso pos < bytes.Length AndAlso bytes(pos) > 127)
             pos += 1
         Loop
         Dim s_pos As Integer = 0

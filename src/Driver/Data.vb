@@ -1011,6 +1011,9 @@ Namespace Driver
 
             ' Tip: find out length of string on AlreVia.
             Dim count As Integer = Me._AlreViaSystem.NativeMethods.GetDataStringLength(Me._dataNumber, lastError)
+            If lastError <> 0 Then
+                Throw New AlreViaSystemException(lastError)
+            End If
             ' An empty string returns at once, without the second native call.
             If count = 0 Then
                 Return ""

@@ -108,8 +108,7 @@ Namespace Driver
 		<EditorBrowsable(EditorBrowsableState.Advanced)> _
 		Public Function Remove(ByVal item As T) As Boolean Implements System.Collections.Generic.ICollection(Of T).Remove
 			If IsReadOnly Then Throw New InvalidOperationException("The list is read only.")
-			_List.Remove(item)
-			Return Nothing
+			Return _List.Remove(item)
 		End Function
 
 		''' <exclude/>
@@ -132,7 +131,7 @@ Namespace Driver
 		<EditorBrowsable(EditorBrowsableState.Advanced)> _
 		Public Sub Insert(ByVal index As Integer, ByVal item As T) Implements System.Collections.Generic.IList(Of T).Insert
 			If IsReadOnly Then Throw New InvalidOperationException("The list is read only.")
-			_List.Insert(index, item)
+			_List.Insert(index - 1, item)
 		End Sub
 
 		''' <exclude/>
@@ -677,7 +676,8 @@ Namespace Driver
 						Dim tInfo(166) As Integer
 						Dim trans As New Data(AlreViaSystem, 250)
 						trans.GetAsInteger(1, 165, tInfo, 1)                ' all T9-T11 Timingdata
-						If (tInfo(processNumber) >> 16) = 4609 Then      ' Timinginfo of process? (4609 == #defined in AD2000.dll )
+						' The 165 values hold the timing of processes 1 to 10 only.
+						If processNumber <= 10 AndAlso (tInfo(processNumber) >> 16) = 4609 Then      ' Timinginfo of process? (4609 == #defined in AD2000.dll )
 							' The block for process n starts at n*15, and the word at +2 holds the
 							' bits of a Single. Process 2 reads words 30, 31, 32, 34, 37, 36 and
 							' 38, in the constructor's argument order.

@@ -17,7 +17,7 @@ Namespace Driver
         Private Shared ReadOnly Property DebugErrorMap() As Hashtable
             Get
                 If _DebugErrorMap Is Nothing Then
-                    _DebugErrorMap = New Hashtable
+                    Dim newDebugErrorMap As New Hashtable
 
                     ' The Open and Close below throw FileNotFoundException for a wrong path before
                     ' any parsing.
@@ -41,9 +41,11 @@ Namespace Driver
 
                         ' Keys combine number and language, e.g. No="42" gives "42English" and
                         ' "42German". A repeated No makes Hashtable.Add throw.
-                        _DebugErrorMap.Add(number.ToString & "English", englishText)
-                        _DebugErrorMap.Add(number.ToString & "German", germanText)
+                        newDebugErrorMap.Add(number.ToString & "English", englishText)
+                        newDebugErrorMap.Add(number.ToString & "German", germanText)
                     Next
+                    ' Kept only when the whole file was read, so a failed read is tried again.
+                    _DebugErrorMap = newDebugErrorMap
                 End If
                 Return _DebugErrorMap
             End Get

@@ -217,11 +217,13 @@ Namespace Driver
             End If
 
             Dim ADS As DeviceEntry = CType(Me.Items(e.Index), DeviceEntry)
+            Dim ForeColorBrush As New SolidBrush(Me.ForeColor)
+            Dim imgatr As New ImageAttributes
 
             Try
                 ' ForeColor by default; gray when disabled, HighlightText on a selected row to
                 ' contrast with the highlight.
-                Dim DrawBrush As Brush = New SolidBrush(Me.ForeColor)
+                Dim DrawBrush As Brush = ForeColorBrush
 
                 If DisabledType = True Then
                     DrawBrush = Brushes.Gray
@@ -231,15 +233,13 @@ Namespace Driver
                     End If
                     ' White is the image list's transparent colour, so this box keeps icon
                     ' backgrounds white on highlighted rows.
-                    e.Graphics.FillRectangle(New SolidBrush(Color.White), New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, 30, 16))
+                    e.Graphics.FillRectangle(Brushes.White, New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, 30, 16))
 
 
                 End If
                 ' The number is shown in hexadecimal, e.g. device 10 as "A", placed right of the
                 ' 30-pixel icon box.
                 e.Graphics.DrawString(Hex(ADS.DeviceNumber), Me.Font, DrawBrush, 40, e.Bounds.Top + 2)
-
-                Dim imgatr As New ImageAttributes
 
                 Dim unt As GraphicsUnit = GraphicsUnit.Pixel
                 Dim graphimg As Image = Nothing
@@ -281,9 +281,12 @@ Namespace Driver
                     ' fixed x of 3.
                     Dim recDest As New Rectangle(3, e.Bounds.Top + 1, graphimg.Width, graphimg.Height)
                     e.Graphics.DrawImage(graphimg, recDest, 0.0F, 0.0F, CSng(graphimg.Width), CSng(graphimg.Height), unt, imgatr)
+                    ' The image list hands out a new copy of the image on each call.
+                    graphimg.Dispose()
                 End If
             Finally
-
+                ForeColorBrush.Dispose()
+                imgatr.Dispose()
             End Try
 
 

@@ -16,14 +16,14 @@ Namespace Driver
         Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, _
                                      ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
             Dim WindowsFormsEditorService As IWindowsFormsEditorService = provider.GetService(GetType(IWindowsFormsEditorService))
-            Dim DelEdit As New DeviceNoEditorControl()
-
-            DelEdit.DeviceNo = value
-            ' DropDownControl returns only after the drop-down closes, so DeviceNo read below is
-            ' the user's choice.
-            WindowsFormsEditorService.DropDownControl(DelEdit)
-            ' An unconfigured value returns the first device, or -1 if no device is configured.
-            Return DelEdit.DeviceNo
+            Using DelEdit As New DeviceNoEditorControl()
+                DelEdit.DeviceNo = value
+                ' DropDownControl returns only after the drop-down closes, so DeviceNo read below
+                ' is the user's choice.
+                WindowsFormsEditorService.DropDownControl(DelEdit)
+                ' An unconfigured value returns the first device, or -1 if no device is configured.
+                Return DelEdit.DeviceNo
+            End Using
         End Function
 
         Public Overloads Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle

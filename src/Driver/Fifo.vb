@@ -371,7 +371,7 @@ Public Class Fifo
     Public Function GetAsSingle(ByVal pcArray As Single(), _
                                 ByVal pcArrayIndex As Integer) As Single
         Dim count As Integer = Me.Count
-        GetAsSingle(Me.Count, pcArray, pcArrayIndex)
+        GetAsSingle(count, pcArray, pcArrayIndex)
         Return count
     End Function
 
@@ -416,7 +416,7 @@ Public Class Fifo
     Public Function GetAsDouble(ByVal pcArray As Double(), _
                                 ByVal pcArrayIndex As Integer) As Double
         Dim count As Integer = Me.Count
-        GetAsDouble(Me.Count, pcArray, pcArrayIndex)
+        GetAsDouble(count, pcArray, pcArrayIndex)
         Return count
     End Function
 

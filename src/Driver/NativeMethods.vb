@@ -3784,7 +3784,6 @@ Namespace Driver
             ' After the first call this returns at once. Later calls from the constructor or from
             ' the Shared wrappers cost only this flag test.
             If _Initialized Then Return
-            _Initialized = True
             ' IntPtr.Size is 4 only in a 32-bit process, so that case binds every handler to the
             ' alrevia32.dll declarations. Any other size takes the Else branch and binds to
             ' alrevia64.dll. P/Invoke loads a library the first time one of its entry points is
@@ -3889,6 +3888,9 @@ Namespace Driver
                 GetReferenceCountAnyCpu = New GetReferenceCountHandler(AddressOf GetReferenceCount64)
                 GetDevIdAnyCpu = New GetDevIdHandler(AddressOf GetDevId64)
             End If
+            ' Set only once every handler is bound, so no caller finds the flag set and a handler
+            ' still Nothing.
+            _Initialized = True
         End Sub
 
         ''' <summary>

@@ -206,8 +206,8 @@ Namespace Driver
             End If
             If Key Is Nothing Then Return Nothing
             Dim value As Object = Key.GetValue(name)
-            If value Is Nothing Then Return Nothing
             Key.Close()
+            If value Is Nothing Then Return Nothing
             Return value.ToString
         End Function
         ''' <summary>
