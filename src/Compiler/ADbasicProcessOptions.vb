@@ -202,13 +202,11 @@ Namespace Compiler
 			argumentList.Add(_CreateDebugInformationSwitch)
 			argumentList.Add(_CreateTimingInformationSwitch)
 
-			Dim processOptions = argumentList
-
 			' With High priority the low priority level is kept but never emitted.
 			If (_ProcessPriority = ProcessPriority.Low) Then
-				processOptions.Add(_LowPriorityLevelSwitch)
+				argumentList.Add(_LowPriorityLevelSwitch)
 			End If
-			Return processOptions
+			Return argumentList
 
         End Function
 	End Class

@@ -1,7 +1,3 @@
-Imports System.Security.Permissions
-Imports System.IO
-Imports Microsoft.Win32
-
 Namespace Compiler
 
     ''' <summary>
