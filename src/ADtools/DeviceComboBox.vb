@@ -1,7 +1,5 @@
-Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.ComponentModel
-Imports AlreVia.ADtools.DeviceComboBox
 
 Namespace ADtools
     ''' <summary>
@@ -67,9 +65,7 @@ Namespace ADtools
         ''' False here.
         ''' </summary>
         Public Shared Function IsUsbDeviceConnected(ByVal deviceNumber As Integer) As Boolean
-            Dim ct As Integer = Driver.NativeMethods.GetConnectionType(deviceNumber)
-
-            Select Case ct
+            Select Case Driver.NativeMethods.GetConnectionType(deviceNumber)
                 Case 1
                     Return True
             End Select
@@ -197,7 +193,7 @@ Namespace ADtools
 
             e.DrawBackground()
 
-            Dim IsDisabled As Boolean = (e.State And DrawItemState.Disabled) <> 0
+            Dim isDisabled As Boolean = (e.State And DrawItemState.Disabled) <> 0
             Dim hasFocus As Boolean = ((e.State And DrawItemState.Focus) <> 0) And ((e.State And DrawItemState.NoFocusRect) = 0)
             Dim isSelected As Boolean = (e.State And DrawItemState.Selected) <> 0
 
@@ -205,15 +201,15 @@ Namespace ADtools
                 e.DrawFocusRectangle()
             End If
 
-            Dim sdc As DeviceEntry = DirectCast(Items(e.Index), DeviceEntry)
+            Dim entry As DeviceEntry = DirectCast(Items(e.Index), DeviceEntry)
             Dim foreColorBrush As New System.Drawing.SolidBrush(ForeColor)
-            Dim transBitmap As ImageAttributes = New ImageAttributes
+            Dim attributes As New ImageAttributes
             Try
-                Dim br As Brush = foreColorBrush
-                If IsDisabled Then
-                    br = Brushes.Gray
+                Dim textBrush As Brush = foreColorBrush
+                If isDisabled Then
+                    textBrush = Brushes.Gray
                 Else
-                    If isSelected Then br = SystemBrushes.HighlightText
+                    If isSelected Then textBrush = SystemBrushes.HighlightText
                     ' White box behind the icon on enabled rows; disabled rows keep the plain
                     ' background.
                     e.Graphics.FillRectangle(Brushes.White, New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, 30, 16))
@@ -221,48 +217,44 @@ Namespace ADtools
 
                 ' Device numbers are shown in hexadecimal, e.g. 10 as "A", starting at x=40 right
                 ' of the icon.
-                e.Graphics.DrawString(Hex(sdc.DeviceNumber), Font, br, 40, e.Bounds.Top + 2)
+                e.Graphics.DrawString(Hex(entry.DeviceNumber), Font, textBrush, 40, e.Bounds.Top + 2)
 
-                Dim units As GraphicsUnit = GraphicsUnit.Pixel
-                Dim bm As Image = Nothing
-
-                Dim destPoint As PointF = New PointF(2, e.Bounds.Top + 1)
+                Dim deviceImage As Image = Nothing
                 ' Gray scale: R, G and B each become a third of their sum plus 0.2 times alpha,
                 ' and alpha drops to 20%; opaque red (1,0,0,1) ends as 0.53 gray at 0.2 alpha.
-                If IsDisabled Then
+                If isDisabled Then
                     ' disabled images are gray scaled
                     Dim colorMatrix As Single()() = {New Single() {0.33F, 0.33F, 0.33F, 0F, 0F}, _
                             New Single() {0.33F, 0.33F, 0.33F, 0F, 0F}, _
                             New Single() {0.33F, 0.33F, 0.33F, 0F, 0F}, _
                             New Single() {0.2F, 0.2F, 0.2F, 0.2F, 0.2F}, _
                             New Single() {0F, 0F, 0F, 0F, 1F}}
-                    Dim newColorMatrix As ColorMatrix = New ColorMatrix(colorMatrix)
-                    transBitmap.SetColorMatrix(newColorMatrix)
+                    attributes.SetColorMatrix(New ColorMatrix(colorMatrix))
                 End If
 
                 ' Image indexes 0 to 3 follow the order set in the designer file; Unknown gets no
                 ' icon.
-                Select Case sdc.DeviceConnectionType
+                Select Case entry.DeviceConnectionType
                     Case AlreVia.Driver.DeviceConnectionType.Link
-                        bm = IL.Images(0)
+                        deviceImage = IL.Images(0)
                     Case AlreVia.Driver.DeviceConnectionType.Usb
-                        bm = IL.Images(1)
+                        deviceImage = IL.Images(1)
                     Case AlreVia.Driver.DeviceConnectionType.UsbNotReady
-                        bm = IL.Images(2)
+                        deviceImage = IL.Images(2)
                     Case AlreVia.Driver.DeviceConnectionType.TcpIP
-                        bm = IL.Images(3)
+                        deviceImage = IL.Images(3)
                 End Select
 
-                If bm IsNot Nothing Then
-                    Dim rect As Rectangle = New Rectangle(3, e.Bounds.Top + 1, bm.Width, bm.Height)
+                If deviceImage IsNot Nothing Then
+                    Dim rect As Rectangle = New Rectangle(3, e.Bounds.Top + 1, deviceImage.Width, deviceImage.Height)
                     e.Graphics.DrawImage( _
-                        bm, rect, 0.0F, 0.0F, CSng(bm.Width), CSng(bm.Height), units, transBitmap)
+                        deviceImage, rect, 0.0F, 0.0F, CSng(deviceImage.Width), CSng(deviceImage.Height), GraphicsUnit.Pixel, attributes)
                     ' The image list hands out a new copy of the image on each call.
-                    bm.Dispose()
+                    deviceImage.Dispose()
                 End If
             Finally
                 foreColorBrush.Dispose()
-                transBitmap.Dispose()
+                attributes.Dispose()
             End Try
         End Sub
 #End Region

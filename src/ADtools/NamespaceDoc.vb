@@ -1,6 +1,3 @@
-Imports System.Runtime.CompilerServices
-
-Imports AlreVia.ADtools.DeviceComboBox
 Namespace ADtools
 
     ''' <summary>
