@@ -13,8 +13,7 @@ Public Class Ain
             ' This is an exact type match, so controls derived from AnalogIoChannel are not
             ' collected.
             If ctl.GetType Is GetType(AnalogIoChannel) Then
-                Dim kanal As AnalogIoChannel = ctl
-                kanaele.Add(kanal)
+                kanaele.Add(ctl)
             End If
         Next
         ' Kanaele Sortieren

@@ -73,26 +73,26 @@ Public Class Counter
     ''' fall into the mHz branch.
     ''' </summary>
     Private Function GetFreqString(ByVal Freq_Hz As Single) As String
-        Dim el As String = "Hz"
-        Dim va As Single = Freq_Hz
+        Dim unit As String = "Hz"
+        Dim value As Single = Freq_Hz
         If Freq_Hz < 1 Then
-            va = Freq_Hz * 1000
-            el = "mHz"
+            value = Freq_Hz * 1000
+            unit = "mHz"
         End If
         If Freq_Hz >= 1 Then
-            va = Freq_Hz
-            el = "Hz"
+            value = Freq_Hz
+            unit = "Hz"
             If Freq_Hz >= 1000 Then
-                va = Freq_Hz / 1000
-                el = "kHz"
+                value = Freq_Hz / 1000
+                unit = "kHz"
                 If Freq_Hz >= 1000000 Then
-                    va = Freq_Hz / 1000000
-                    el = "MHz"
+                    value = Freq_Hz / 1000000
+                    unit = "MHz"
                 End If
 
             End If
         End If
-        Return va.ToString("0.000") & " " & el
+        Return value.ToString("0.000") & " " & unit
     End Function
 
     Public Sub SetPWMDuty_Percent(ByVal percent As Single)

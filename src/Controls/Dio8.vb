@@ -265,13 +265,13 @@ Public Class Dio8
     End Sub
 
     Private Sub WertTextBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WertTextBox.Validating
-        Dim z As Byte
+        Dim neuerWert As Byte
         ' In Input direction the box only shows the input value, which is no output to write.
         If DataDirection = IOButton.DioDataDirection.Input Then Exit Sub
         ' MaxLength 2 limits input to at most FF; lowercase and single digits parse too.
-        If (Byte.TryParse(WertTextBox.Text, NumberStyles.HexNumber, CultureInfo.CurrentCulture, z)) Then
+        If (Byte.TryParse(WertTextBox.Text, NumberStyles.HexNumber, CultureInfo.CurrentCulture, neuerWert)) Then
             ' The setter rewrites the text in normalised form, e.g. "a" becomes "0A".
-            OutputValue = z
+            OutputValue = neuerWert
             RaiseEvent ValueHasChanged(Me, New EventArgs)
         Else
             ' e.Cancel is not set, so focus can still leave with the invalid text; the output
