@@ -648,13 +648,13 @@ Public Class AlreViaController
     End Sub
     Friend Sub GetCalDate(ByRef Day As Integer, ByRef Month As Integer, ByRef Year As Integer, ByRef User As Integer)
         Try
-            Dim getcal(3) As Integer
+            Dim kalibrierDatum(3) As Integer
             ' Four values are read, day, month, year and user, into a zero-based local array.
-            alreviaSystem.Datas(Datas.calDateRead).GetAsInteger(1, 4, getcal)
-            Day = getcal(0)
-            Month = getcal(1)
-            Year = getcal(2)
-            User = getcal(3)
+            alreviaSystem.Datas(Datas.calDateRead).GetAsInteger(1, 4, kalibrierDatum)
+            Day = kalibrierDatum(0)
+            Month = kalibrierDatum(1)
+            Year = kalibrierDatum(2)
+            User = kalibrierDatum(3)
         Catch ex As Driver.AlreViaSystemException
             AlreViaExceptionLogEintrag(ex)
             RaiseEvent AlreViaControllerException(ex)
@@ -774,14 +774,14 @@ Public Class AlreViaController
         ' Entries are only written when the LogErrors setting is on. Each entry is appended to the
         ' file in the common application data folder.
         If My.Settings.LogErrors Then
-            Dim mDateinamenderlogdatei As String = Application.CommonAppDataPath & "\ADtest.Error.log"
-            Dim meintrag As String
-            meintrag = vbCrLf
-            meintrag = meintrag & "Datum: " & CStr(Now()) & vbCrLf
-            meintrag = meintrag & "Typ: " & typ & vbCrLf & vbCrLf
-            meintrag = meintrag & beschreibung & vbCrLf
-            meintrag = meintrag & "----------------------------------------------" & vbCrLf & vbCrLf
-            My.Computer.FileSystem.WriteAllText(mDateinamenderlogdatei, meintrag, True)
+            Dim logDateiname As String = Application.CommonAppDataPath & "\ADtest.Error.log"
+            Dim eintrag As String
+            eintrag = vbCrLf
+            eintrag = eintrag & "Datum: " & CStr(Now()) & vbCrLf
+            eintrag = eintrag & "Typ: " & typ & vbCrLf & vbCrLf
+            eintrag = eintrag & beschreibung & vbCrLf
+            eintrag = eintrag & "----------------------------------------------" & vbCrLf & vbCrLf
+            My.Computer.FileSystem.WriteAllText(logDateiname, eintrag, True)
         End If
     End Sub
 #End Region

@@ -592,7 +592,7 @@ Partial Public Class CalibrationForm
                                 Case AlreViaSystemType.XA20RevA, AlreViaSystemType.GoldII
                                     'Muss nod20-Bits gerechnet werden, da AlreViaController das brauch.
                                     'GoldII und XA20revA (mit AlreVia-Gold-II) rechnen intern mit 18 Bits.
-                                    calibrationData.UserInputInDigits = Tools.VoltToDigit(adcOffsetInVolt, calibrationResultNod20.Bit18, calibrationData.PgaGain)
+                                    calibrationData.UserInputInDigits = Tools.VoltToDigit(adcOffsetInVolt, CalibrationResultNod20.Bit18, calibrationData.PgaGain)
                             End Select
                             SetState(CalibrationState.KalAdcOffsetMeasure)
                             WaitForState(CalibrationState.KalAdcOffsetCalculate)

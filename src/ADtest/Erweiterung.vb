@@ -109,7 +109,7 @@ Public Class Erweiterung
       Dim alreviaSystemTyp As AlreViaSystemType
       Dim erwTyp As ErweiterungsTyp
       Dim istAuto, istInstalliert As Boolean
-      Dim st = EnumOk(alreviaSystemTyp, extensionKnoten("AlreViaSystemType").InnerText) AndAlso _
+      Dim gueltig = EnumOk(alreviaSystemTyp, extensionKnoten("AlreViaSystemType").InnerText) AndAlso _
         EnumOk(erwTyp, extensionKnoten("ErweiterungsTyp").InnerText) AndAlso _
         Boolean.TryParse(extensionKnoten("Auto").InnerText, istAuto) AndAlso _
         Boolean.TryParse(extensionKnoten("Installiert").InnerText, istInstalliert)
@@ -119,7 +119,7 @@ Public Class Erweiterung
       Dim istUnsichtbar As Boolean
       Boolean.TryParse(extensionKnoten("Unsichtbar").InnerText, istUnsichtbar)
 
-      If st Then
+      If gueltig Then
         extensions.Add(New Erweiterung(alreviaSystemTyp, erwTyp, istAuto, istInstalliert, anzeigeText, istUnsichtbar, beschreibungText))
       End If
     Next

@@ -36,9 +36,7 @@ Partial Public Class ErweiterungAnzeige
     End Sub
 
     Private Shared Sub SetLabelX(ByVal label As System.Windows.Forms.Label, ByVal x As Integer)
-        Dim p As Point = label.Location
-        Dim x0 As New Point(x, p.Y)
-        label.Location = x0
+        label.Location = New Point(x, label.Location.Y)
     End Sub
 
     ''' <summary>

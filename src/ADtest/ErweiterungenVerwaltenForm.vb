@@ -22,20 +22,20 @@ Friend Class ErweiterungenVerwaltenForm
         erweiterungAnzeigen = New List(Of ErweiterungAnzeige)
 
         'Erweiterungen einfügen
-        Dim I As Integer = 1
-        For Each er In erweiterungen
-            Dim era As New ErweiterungAnzeige(er, AnzeigeModus.Manage)
-            AddHandler era.GoldCanChecked, AddressOf CheckCanPlausibilitaet
-            era.Dock = DockStyle.Top
-            era.Parent = TableLayoutPanel1
-            I += 1
-            TableLayoutPanel1.SetRow(era, I)
-            erweiterungAnzeigen.Add(era)
+        Dim zeile As Integer = 1
+        For Each erweiterung In erweiterungen
+            Dim anzeige As New ErweiterungAnzeige(erweiterung, AnzeigeModus.Manage)
+            AddHandler anzeige.GoldCanChecked, AddressOf CheckCanPlausibilitaet
+            anzeige.Dock = DockStyle.Top
+            anzeige.Parent = TableLayoutPanel1
+            zeile += 1
+            TableLayoutPanel1.SetRow(anzeige, zeile)
+            erweiterungAnzeigen.Add(anzeige)
         Next
 
         'Button-Panel hinzufügen
-        I += 1
-        TableLayoutPanel1.SetRow(PanelButtons, I)
+        zeile += 1
+        TableLayoutPanel1.SetRow(PanelButtons, zeile)
 
     End Sub
 
@@ -44,8 +44,8 @@ Friend Class ErweiterungenVerwaltenForm
     End Sub
 
     Friend Sub UpdateAlreViaSystemType(ByVal alreviaSystemType As AlreViaSystemType)
-        For Each era In erweiterungAnzeigen
-            era.SetVisible(alreviaSystemType)
+        For Each anzeige In erweiterungAnzeigen
+            anzeige.SetVisible(alreviaSystemType)
         Next
     End Sub
 
@@ -55,10 +55,10 @@ Friend Class ErweiterungenVerwaltenForm
     End Sub
 
     Private Sub CheckCanPlausibilitaet(ByVal sender As Object, ByVal e As EventArgs)
-        For Each era In erweiterungAnzeigen
+        For Each anzeige In erweiterungAnzeigen
             ' Every display gets the checked one as sender, so the others can adjust their options
             ' to it.
-            era.CheckGoldCanPlausibilitaet(DirectCast(sender, ErweiterungAnzeige))
+            anzeige.CheckGoldCanPlausibilitaet(DirectCast(sender, ErweiterungAnzeige))
         Next
     End Sub
 

@@ -286,7 +286,7 @@ Public Class HauptForm
         Const XA20DO1 = ErweiterungsTyp.XA20MUX_Fast_Bit0
         Const XA20DO2 = ErweiterungsTyp.XA20MUX_Fast_Bit1
         ' 1000 stands above every counter number, so the first installed counter always lowers it.
-        Dim maxcntch As Integer = 1000
+        Dim lowestCounterNumber As Integer = 1000
         Dim dioVisible As Boolean = False
         Dim counterVisible As Boolean = False
         Dim pwmVisible As Boolean = False
@@ -388,31 +388,31 @@ Public Class HauptForm
                                 rsVisible = True
                             Case ErweiterungsTyp.XA20CNT1
                                 counterFenster.Counter1.Visible = True
-                                If maxcntch > 1 Then maxcntch = 1
+                                If lowestCounterNumber > 1 Then lowestCounterNumber = 1
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT2
                                 counterFenster.Counter2.Visible = True
-                                If maxcntch > 2 Then maxcntch = 2
+                                If lowestCounterNumber > 2 Then lowestCounterNumber = 2
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT3
                                 counterFenster.Counter3.Visible = True
-                                If maxcntch > 3 Then maxcntch = 3
+                                If lowestCounterNumber > 3 Then lowestCounterNumber = 3
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT4
                                 counterFenster.Counter4.Visible = True
-                                If maxcntch > 4 Then maxcntch = 4
+                                If lowestCounterNumber > 4 Then lowestCounterNumber = 4
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT5
                                 counterFenster.Counter5.Visible = True
-                                If maxcntch > 5 Then maxcntch = 5
+                                If lowestCounterNumber > 5 Then lowestCounterNumber = 5
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT6
                                 counterFenster.Counter6.Visible = True
-                                If maxcntch > 6 Then maxcntch = 6
+                                If lowestCounterNumber > 6 Then lowestCounterNumber = 6
                                 counterVisible = True
                             Case ErweiterungsTyp.XA20CNT7
                                 counterFenster.Counter7.Visible = True
-                                If maxcntch > 7 Then maxcntch = 7
+                                If lowestCounterNumber > 7 Then lowestCounterNumber = 7
                                 counterVisible = True
                             Case ErweiterungsTyp.GoldIIProfibus
                                 GBXA20COMP.Visible = True
@@ -466,10 +466,10 @@ Public Class HauptForm
 
         Next
 
-        ' maxcntch ends as the lowest installed XA20 counter number, or stays at 1000 when none is
-        ' installed. Only that counter shows its description. Example: CNT3 and CNT5 installed
-        ' give 3, so only Counter3 shows it. For 1 or 1000 no description is shown.
-        Select Case maxcntch
+        ' lowestCounterNumber ends as the lowest installed XA20 counter number, or stays at 1000
+        ' when none is installed. Only that counter shows its description. Example: CNT3 and CNT5
+        ' installed give 3, so only Counter3 shows it. For 1 or 1000 no description is shown.
+        Select Case lowestCounterNumber
             Case 2
                 counterFenster.Counter2.DescriptionVisible = True
             Case 3
@@ -957,19 +957,19 @@ Public Class HauptForm
         Dim caldate_TT As Integer
         Dim caldate_MM As Integer
         Dim caldate_YY As Integer
-        Dim caldate_DEF As Integer
-        alreviaController.GetCalDate(caldate_TT, caldate_MM, caldate_YY, caldate_DEF)
+        Dim caldate_User As Integer
+        alreviaController.GetCalDate(caldate_TT, caldate_MM, caldate_YY, caldate_User)
         ' 0 means no data, 1 a user calibration, 2 a factory calibration. Other values show no
         ' message.
-        If caldate_DEF = 0 Then
+        If caldate_User = 0 Then
             MessageBox.Show("No calibration information found")
         End If
         ' Month and day are padded to two digits; the year is shown as stored.
         Dim info As String = caldate_YY.ToString() & "/" & caldate_MM.ToString("00") & "/" & caldate_TT.ToString("00")
-        If caldate_DEF = 1 Then
+        If caldate_User = 1 Then
             MessageBox.Show("Last calibration was done by user (Y/M/D): " & info)
         End If
-        If caldate_DEF = 2 Then
+        If caldate_User = 2 Then
             MessageBox.Show("Last calibration was done by factory (Y/M/D): " & info)
         End If
     End Sub

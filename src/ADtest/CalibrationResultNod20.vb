@@ -2,7 +2,7 @@ Namespace ADtest
 ''' <summary>
 ''' Resolution of the XA20's calibration values: its Gold II core computes with 18 bits.
 ''' </summary>
-Friend Enum calibrationResultNod20
+Friend Enum CalibrationResultNod20
     Bit18 = 18
 End Enum
 End Namespace
