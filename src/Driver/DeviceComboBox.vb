@@ -70,8 +70,7 @@ Namespace Driver
         ''' </summary>
         Public Shared Function IsUsbDeviceConnected(ByVal deviceNumber As Integer) As Boolean
             ' Only code 1 returns True here, while GetConnectionType also maps 11 to Usb.
-            Dim _ADuInst As Integer = NativeMethods.GetConnectionType(deviceNumber)
-            Select Case _ADuInst
+            Select Case NativeMethods.GetConnectionType(deviceNumber)
                 Case 1
                     Return True
                 Case Else
@@ -121,10 +120,10 @@ Namespace Driver
         <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never), System.ComponentModel.Browsable(False)> _
         Private Class DeviceEntry
             Public DeviceNumber As Integer
-            Public DeviceTyp As DeviceConnectionType
-            Public Sub New(ByVal DeviceNo As Integer, ByVal DeviceTyp As DeviceConnectionType)
+            Public DeviceConnectionType As DeviceConnectionType
+            Public Sub New(ByVal DeviceNo As Integer, ByVal DeviceConnectionType As DeviceConnectionType)
                 Me.DeviceNumber = DeviceNo
-                Me.DeviceTyp = DeviceTyp
+                Me.DeviceConnectionType = DeviceConnectionType
             End Sub
         End Class
 
@@ -166,23 +165,23 @@ Namespace Driver
         ''' <returns><c>True</c> if the current selection was kept, <c>False</c> if not.</returns>
         Public Function ReadDevices() As Boolean
             ' Remember the selection first, because clearing the items also clears the selection.
-            Dim _CurrentItem As Integer = -1
+            Dim oldDeviceNumber As Integer = -1
 
-            If Not Me.SelectedItem Is Nothing Then _CurrentItem = DirectCast(Me.SelectedItem, DeviceEntry).DeviceNumber
+            If Not Me.SelectedItem Is Nothing Then oldDeviceNumber = DirectCast(Me.SelectedItem, DeviceEntry).DeviceNumber
 
             Me.BeginUpdate()
 
             Me.Items.Clear()
-            For Each VDr As Integer In AlreViaSystem.ConfiguredDevices
+            For Each deviceNo As Integer In AlreViaSystem.ConfiguredDevices
                 ' The native connection type is queried once per device here, so drawing does not
                 ' call it.
-                Me.Items.Add(New DeviceEntry(VDr, Me.GetConnectionType(VDr)))
+                Me.Items.Add(New DeviceEntry(deviceNo, Me.GetConnectionType(deviceNo)))
             Next
 
             Me.EndUpdate()
             ' Short-circuits when nothing was selected; if the old device is gone, the box is left
             ' without a selection.
-            Return _CurrentItem > 0 AndAlso Me.SetDeviceNumber(_CurrentItem)
+            Return oldDeviceNumber > 0 AndAlso Me.SetDeviceNumber(oldDeviceNumber)
         End Function
 
         Private Sub Init()
@@ -204,32 +203,32 @@ Namespace Driver
             ' Index can be -1 when the closed box has no selection, so nothing is drawn then.
             If e.Index < 0 Or e.Index >= Me.Items.Count Then Exit Sub
 
-            Dim DisabledType As Boolean = (e.State And DrawItemState.Disabled) <> 0
-            Dim Focus As Boolean = (((e.State And DrawItemState.Focus) <> 0) _
+            Dim isDisabled As Boolean = (e.State And DrawItemState.Disabled) <> 0
+            Dim hasFocus As Boolean = (((e.State And DrawItemState.Focus) <> 0) _
                                     AndAlso ((e.State And DrawItemState.NoFocusRect) = 0))
-            Dim Selected As Boolean = (e.State And DrawItemState.Selected) <> 0
+            Dim isSelected As Boolean = (e.State And DrawItemState.Selected) <> 0
 
 
             e.DrawBackground()
 
-            If Focus = True Then
+            If hasFocus Then
                 e.DrawFocusRectangle()
             End If
 
-            Dim ADS As DeviceEntry = CType(Me.Items(e.Index), DeviceEntry)
-            Dim ForeColorBrush As New SolidBrush(Me.ForeColor)
-            Dim imgatr As New ImageAttributes
+            Dim entry As DeviceEntry = CType(Me.Items(e.Index), DeviceEntry)
+            Dim foreColorBrush As New SolidBrush(Me.ForeColor)
+            Dim imageAttributes As New ImageAttributes
 
             Try
                 ' ForeColor by default; gray when disabled, HighlightText on a selected row to
                 ' contrast with the highlight.
-                Dim DrawBrush As Brush = ForeColorBrush
+                Dim textBrush As Brush = foreColorBrush
 
-                If DisabledType = True Then
-                    DrawBrush = Brushes.Gray
+                If isDisabled Then
+                    textBrush = Brushes.Gray
                 Else
-                    If Selected Then
-                        DrawBrush = SystemBrushes.HighlightText
+                    If isSelected Then
+                        textBrush = SystemBrushes.HighlightText
                     End If
                     ' White is the image list's transparent colour, so this box keeps icon
                     ' backgrounds white on highlighted rows.
@@ -239,14 +238,11 @@ Namespace Driver
                 End If
                 ' The number is shown in hexadecimal, e.g. device 10 as "A", placed right of the
                 ' 30-pixel icon box.
-                e.Graphics.DrawString(Hex(ADS.DeviceNumber), Me.Font, DrawBrush, 40, e.Bounds.Top + 2)
+                e.Graphics.DrawString(Hex(entry.DeviceNumber), Me.Font, textBrush, 40, e.Bounds.Top + 2)
 
-                Dim unt As GraphicsUnit = GraphicsUnit.Pixel
-                Dim graphimg As Image = Nothing
-                ' Rectangle Position According To Bounds Left.
-                Dim IPos As New PointF(2, e.Bounds.Top + 1)
+                Dim deviceImage As Image = Nothing
 
-                If DisabledType = True Then
+                If isDisabled Then
                     ' Each colour channel becomes 0.33 times (R+G+B) plus 0.2 times alpha, and
                     ' alpha drops to 20%; opaque red becomes grey 0.53 at alpha 0.2.
                     Dim grayArray()() As Single = _
@@ -260,33 +256,33 @@ Namespace Driver
                     Dim grayClrMatrix As New ColorMatrix(grayArray)
 
                     'set the color from image attributes
-                    imgatr.SetColorMatrix(grayClrMatrix)
+                    imageAttributes.SetColorMatrix(grayClrMatrix)
 
                 End If
 
                 ' Icon indexes 0 to 3 must match the image list order; Unknown gets no icon.
-                Select Case ADS.DeviceTyp
+                Select Case entry.DeviceConnectionType
                     Case DeviceConnectionType.Link
-                        graphimg = Me.IL.Images(0)
+                        deviceImage = Me.IL.Images(0)
                     Case DeviceConnectionType.Usb
-                        graphimg = Me.IL.Images(1)
+                        deviceImage = Me.IL.Images(1)
                     Case DeviceConnectionType.UsbNotReady
-                        graphimg = Me.IL.Images(2)
+                        deviceImage = Me.IL.Images(2)
                     Case DeviceConnectionType.TcpIP
-                        graphimg = Me.IL.Images(3)
+                        deviceImage = Me.IL.Images(3)
                 End Select
 
-                If graphimg IsNot Nothing Then
+                If deviceImage IsNot Nothing Then
                     ' Destination size equals the image size, so icons are drawn unscaled at a
                     ' fixed x of 3.
-                    Dim recDest As New Rectangle(3, e.Bounds.Top + 1, graphimg.Width, graphimg.Height)
-                    e.Graphics.DrawImage(graphimg, recDest, 0.0F, 0.0F, CSng(graphimg.Width), CSng(graphimg.Height), unt, imgatr)
+                    Dim recDest As New Rectangle(3, e.Bounds.Top + 1, deviceImage.Width, deviceImage.Height)
+                    e.Graphics.DrawImage(deviceImage, recDest, 0.0F, 0.0F, CSng(deviceImage.Width), CSng(deviceImage.Height), GraphicsUnit.Pixel, imageAttributes)
                     ' The image list hands out a new copy of the image on each call.
-                    graphimg.Dispose()
+                    deviceImage.Dispose()
                 End If
             Finally
-                ForeColorBrush.Dispose()
-                imgatr.Dispose()
+                foreColorBrush.Dispose()
+                imageAttributes.Dispose()
             End Try
 
 

@@ -15,14 +15,14 @@ Namespace Driver
 
         Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, _
                                      ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
-            Dim WindowsFormsEditorService As IWindowsFormsEditorService = provider.GetService(GetType(IWindowsFormsEditorService))
-            Using DelEdit As New DeviceNoEditorControl()
-                DelEdit.DeviceNo = value
+            Dim editorService As IWindowsFormsEditorService = provider.GetService(GetType(IWindowsFormsEditorService))
+            Using editorControl As New DeviceNoEditorControl()
+                editorControl.DeviceNo = value
                 ' DropDownControl returns only after the drop-down closes, so DeviceNo read below
                 ' is the user's choice.
-                WindowsFormsEditorService.DropDownControl(DelEdit)
+                editorService.DropDownControl(editorControl)
                 ' An unconfigured value returns the first device, or -1 if no device is configured.
-                Return DelEdit.DeviceNo
+                Return editorControl.DeviceNo
             End Using
         End Function
 
