@@ -169,14 +169,14 @@ Namespace Driver
             If ADtools.DeviceComboBox.GetConnectionType(_DeviceNumber) <> DeviceConnectionType.TcpIP Then
                 Throw New Exception("GetMacAddress can only be used for ethernet devices.")
             End If
-            Dim s As Integer
+            Dim status As Integer
             Dim err As Integer
-            s = _NativeMethods.GetDevId(intValues, err)
-            ' A driver error code takes precedence over the status value s.
+            status = _NativeMethods.GetDevId(intValues, err)
+            ' A driver error code takes precedence over the status value.
             If err <> 0 Then
                 Throw New AlreViaSystemException(err)
             End If
-            If s <> 0 Then
+            If status <> 0 Then
                 Throw New Exception("Could not collect device information from DLL.")
             Else
                 'reorder values
@@ -195,8 +195,7 @@ Namespace Driver
                     ' BitConverter uses the machine's byte order and IPAddress reads the bytes in
                     ' order, so on a little-endian PC the lowest byte becomes the first octet.
                     ' Example: &H0100A8C0 gives 192.168.0.1.
-                    Dim ad As New System.Net.IPAddress(BitConverter.GetBytes(intValues(2)))
-                    ipAddress = ad.ToString()
+                    ipAddress = New System.Net.IPAddress(BitConverter.GetBytes(intValues(2))).ToString()
                 End If
                 Return macValues
             End If
@@ -471,16 +470,16 @@ Namespace Driver
         <System.ComponentModel.Browsable(False), _
         System.ComponentModel.EditorBrowsable(ComponentModel.EditorBrowsableState.Never)> _
         Public Function isADsimDeskBTL() As Boolean
-            Dim victim As Integer
-            Dim timer As Integer
-            Dim victim2 As Integer
+            Dim processor As Integer
+            Dim cardType As Integer
+            Dim btlVersion As Integer
             Dim err As Integer
-            _NativeMethods.GetProcessorInfo(victim, timer, victim2, err)
+            _NativeMethods.GetProcessorInfo(processor, cardType, btlVersion, err)
             If err > 0 Then
                 Throw New AlreViaSystemException(err)
             End If
-            ' Only the sign of the timer value is used; the other two outputs are discarded.
-            Return timer < 0
+            ' Only the sign of the card type is used; the other two outputs are discarded.
+            Return cardType < 0
         End Function
 
         ''' <summary>returns the free memory for the given
@@ -595,11 +594,11 @@ Namespace Driver
 #Region "methods forced on me"
 
         Public Function TestCommunication() As CommunicationState
-            Dim Error_ As Integer
-            Dim Result As Integer = _NativeMethods.TestVersion(Error_)
+            Dim errorNumber As Integer
+            Dim Result As Integer = _NativeMethods.TestVersion(errorNumber)
             ' Driver error codes are checked first; only when none of the four listed codes
             ' matches does the TestVersion return value decide the state.
-            Select Case Error_
+            Select Case errorNumber
                 Case Is = &H1
                     Return CommunicationState.TimeoutToLink
                 Case Is = &H2

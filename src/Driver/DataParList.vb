@@ -120,11 +120,11 @@ Namespace Driver
 		''' <exclude/>
 		<EditorBrowsable(EditorBrowsableState.Advanced)> _
 		Public Function IndexOf(ByVal item As T) As Integer Implements System.Collections.Generic.IList(Of T).IndexOf
-			Dim ind As Integer = _List.IndexOf(item)
+			Dim index As Integer = _List.IndexOf(item)
 			' A missing item gives -1 unchanged. A found item gives its one-based position, so the
 			' first element returns 1.
-			If (ind < 0) Then Return ind
-			Return ind + 1
+			If (index < 0) Then Return index
+			Return index + 1
 		End Function
 
 		''' <exclude/>
@@ -434,18 +434,18 @@ Namespace Driver
 
 		Friend Function GetStatus() As ProcessStatus
 			Dim result As Integer
-			Dim errnr, processorType, kHz, ErrPar As Integer
+			Dim cardType, processorType, btlVersion, errorNumber As Integer
 
 			' Processes 1 to 10 read their status at parameter -100 plus the process number.
 			If _ProcessNumber < 11 Then
 				result = _AlreViaSystem.PeekPar(-100 + _ProcessNumber)
 			Else
-				_AlreViaSystem.NativeMethods.GetProcessorInfo(processorType, errnr, kHz, ErrPar)
-				If ErrPar <> 0 Then Throw New AlreViaSystemException(ErrPar)
+				_AlreViaSystem.NativeMethods.GetProcessorInfo(processorType, cardType, btlVersion, errorNumber)
+				If errorNumber <> 0 Then Throw New AlreViaSystemException(errorNumber)
 
 				' 1011 is the raw code that ProcessorInfo.Type maps to T11. In that case the slot
 				' is one higher, so process 12 reads 4903 instead of 4902.
-				If (processorType = 1011) And (kHz <= 3000000) Then
+				If (processorType = 1011) And (btlVersion <= 3000000) Then
 					result = _AlreViaSystem.PeekPar(4890 + _ProcessNumber + 1)
 				Else
 					result = _AlreViaSystem.PeekPar(4890 + _ProcessNumber)
@@ -674,8 +674,8 @@ Namespace Driver
 						' tInfo(k) receives data element k, because 165 values are copied in
 						' starting at index 1.
 						Dim tInfo(166) As Integer
-						Dim trans As New Data(AlreViaSystem, 250)
-						trans.GetAsInteger(1, 165, tInfo, 1)                ' all T9-T11 Timingdata
+						Dim timingData As New Data(AlreViaSystem, 250)
+						timingData.GetAsInteger(1, 165, tInfo, 1)                ' all T9-T11 Timingdata
 						' The 165 values hold the timing of processes 1 to 10 only.
 						If processNumber <= 10 AndAlso (tInfo(processNumber) >> 16) = 4609 Then      ' Timinginfo of process? (4609 == #defined in AD2000.dll )
 							' The block for process n starts at n*15, and the word at +2 holds the

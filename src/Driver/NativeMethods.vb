@@ -21,7 +21,7 @@ Namespace Driver
     ''' <item><description><see cref="GetFreeMemoryAllHandler">GetFreeMemoryAll32(memoryType, deviceNumber, errorNumber)</see></description></item>
     ''' <item><description><see cref="GetProcessorInfoHandler">GetProcessorInfo32(processor, cardType, version, deviceNumber, errorNumber)</see></description></item>
     ''' <item><description><see cref="GetKnownDevicenoHandler">GetKnownDeviceno32(deviceNumbers, anzahl)</see></description></item>
-    ''' <item><description><see cref="ADGetConnectionTypeHandler">GetConnectionType32(deviceNumber)</see></description></item>
+    ''' <item><description><see cref="GetConnectionTypeHandler">GetConnectionType32(deviceNumber)</see></description></item>
     ''' <item><description><see cref="GetReferenceCountHandler">GetReferenceCount32()</see></description></item>
     ''' <item><description><see cref="GetDevIdHandler">GetDevId32(deviceNumber, pcArray, errorNumber)</see></description></item>
     ''' <listheader><description>Setting processes</description></listheader>
@@ -73,11 +73,11 @@ Namespace Driver
         ''' Supplies DeviceNumber, narrowed to Short for every instance call, and inDesignMode,
         ''' which short-circuits every instance wrapper.
         ''' </summary>
-        Private _ADwSys As AlreViaSystem
+        Private _AlreViaSystem As AlreViaSystem
 
         ''' <summary>
         ''' A private parameterless constructor blocks New NativeMethods() without an AlreViaSystem.
-        ''' Instance methods would otherwise dereference a Nothing _ADwSys.
+        ''' Instance methods would otherwise dereference a Nothing _AlreViaSystem.
         ''' </summary>
         Private Sub New()
             ' prevents instantiation of class NativeMethods
@@ -90,7 +90,7 @@ Namespace Driver
             ' Every instance call reads DeviceNumber and inDesignMode from this object at the
             ' moment of the call. A changed device number takes effect on the next call, not at
             ' construction.
-            _ADwSys = AlreViaSystem
+            _AlreViaSystem = AlreViaSystem
             ' Instance methods call the *AnyCpu fields without checking them, so the handlers must
             ' be bound before any instance method can run. Doing it here guarantees that.
             InitIfNecessary()
@@ -142,7 +142,7 @@ Namespace Driver
         Private Shared GetDataToFileAnyCpu As GetDataToFileHandler
         Private Shared SetDataFromFileAnyCpu As SetDataFromFileHandler
         Private Shared GetMemoryDSPAnyCpu As GetMemoryDSPHandler
-        Private Shared GetConnectionTypeAnyCpu As ADGetConnectionTypeHandler
+        Private Shared GetConnectionTypeAnyCpu As GetConnectionTypeHandler
         Private Shared GetDataTypeAnyCpu As GetDataTypeHandler
         Private Shared SetLanguageAnyCpu As SetLanguageHandler
         Private Shared DebugModeOnAnyCpu As DebugModeOnHandler
@@ -997,10 +997,10 @@ Namespace Driver
             ' False or the zero enum value and leaves errorNumber as the caller passed it in. For
             ' the many functions where 0 means no error, the result looks like success, so callers
             ' cannot tell from it that nothing ran.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' msg is always passed as 0. The Short result is widened to Integer.
             Return CInt(TestVersionAnyCpu( _
-                CType(_ADwSys.DeviceNumber, Int16), _
+                CType(_AlreViaSystem.DeviceNumber, Int16), _
                 0, _
                 errorNumber _
             ))
@@ -1031,13 +1031,13 @@ Namespace Driver
                                 ByVal boardSize As Integer, _
                                 ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0 without booting. boardSize is passed through unchanged.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' btlFileName is marshaled as a VBByRefStr ANSI buffer. Because the wrapper takes it
             ' ByVal, any text the native side writes back stays local. deviceDLL message is always
             ' passed as 0.
             Return CInt(BootAnyCpu( _
                 btlFileName, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 CType(boardSize, Int32), _
                 CType(0, Short), _
                 errorNumber _
@@ -1063,9 +1063,9 @@ Namespace Driver
         ''' </returns>
         Friend Function GetFreeMemory(ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0 free memory.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             Return CInt(GetFreeMemoryAnyCpu( _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1094,12 +1094,12 @@ Namespace Driver
         ''' </returns>
         Friend Function GetFreeMemoryAll(ByVal memoryType As MemoryTypes.Type, ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' The MemoryTypes.Type value is narrowed to the 16-bit memoryType the native function
             ' takes.
             Return CInt(GetFreeMemoryAllAnyCpu( _
                 CType(memoryType, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1130,12 +1130,12 @@ Namespace Driver
         Friend Function GetWorkload(ByVal priority As Short, ByRef errorNumber As Int32) As Short
             ' Design mode returns 0. That is also a valid workload value, unlike the negative
             ' error results.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' priority is passed through as given; the 1 to 8 range in the XML summary is not
             ' checked here.
             Return GetWorkloadAnyCpu( _
                 priority, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1162,7 +1162,7 @@ Namespace Driver
         ''' </returns>
         Friend Function GetProcessorType(ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0 as the processor type.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             Dim processorType As Integer
             Dim cardType As Integer
             Dim VersionNumber As Integer
@@ -1172,7 +1172,7 @@ Namespace Driver
                 processorType, _
                 cardType, _
                 VersionNumber, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' processorType starts at 0, so a call that writes nothing returns 0.
@@ -1201,12 +1201,12 @@ Namespace Driver
         ''' <param name="errorNumber">Out,Int32: Error code.</param>
         Friend Sub GetProcessorInfo(ByRef ProcessorType As Integer, ByRef CardType As Integer, ByRef BtlVersion As Integer, ByRef errorNumber As Int32)
             ' Design mode leaves all three ByRef outputs as the caller passed them.
-            If _ADwSys.inDesignMode Then Return
+            If _AlreViaSystem.inDesignMode Then Return
             GetProcessorInfoAnyCpu( _
                 ProcessorType, _
                 CardType, _
                 BtlVersion, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Sub
@@ -1232,13 +1232,13 @@ Namespace Driver
                                   ByVal value As Integer, _
                                   ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and writes nothing.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' parameterNumber is narrowed to Short because e_Set_ADBPar takes a 16-bit parameter
             ' number. The CType of value to Integer does not change it.
             Return CShort(SetParAnyCpu( _
                 CType(parameterNumber, Short), _
                 CType(value, Integer), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1264,12 +1264,12 @@ Namespace Driver
                                    ByVal value As Single, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' value goes to the native side as a 32-bit Single.
             Return CShort(SetFParAnyCpu( _
                 CType(parameterNumber, Short), _
                 value, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1295,12 +1295,12 @@ Namespace Driver
                                    ByVal value As Double, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' value is sent as a 64-bit Double through the separate double entry point.
             Return CShort(SetFParDoubleAnyCpu( _
                 CType(parameterNumber, Short), _
                 value, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1323,11 +1323,11 @@ Namespace Driver
         Friend Function GetPar(ByVal parameterNumber As Integer, _
                                   ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, which is also a valid parameter value.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' The Int32 from the native side is returned unchanged; CInt does not alter it.
             Return CInt(GetParAnyCpu( _
                 CType(parameterNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1350,10 +1350,10 @@ Namespace Driver
         Friend Function GetFPar(ByVal parameterNumber As Integer, _
                                   ByRef errorNumber As Int32) As Single
             ' Design mode returns 0, which becomes 0.0.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             Return GetFParAnyCpu( _
                 CType(parameterNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1376,10 +1376,10 @@ Namespace Driver
         Friend Function GetFParDouble(ByVal parameterNumber As Integer, _
                                   ByRef errorNumber As Int32) As Double
             ' Design mode returns 0, which becomes 0.0.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             Return GetFParDoubleAnyCpu( _
                 CType(parameterNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1408,7 +1408,7 @@ Namespace Driver
                                   ByVal pcArrayIndex As Integer, _
                                   ByRef errorNumber As Int32) As Short
             ' Design mode returns before pinning, so pcArray is left untouched.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' The array is pinned so the garbage collector cannot move it while the native side
             ' writes through the raw address computed below. Without pinning, a collection during
             ' the call could move the array and the write would land in unrelated memory.
@@ -1431,7 +1431,7 @@ Namespace Driver
                 CType(startParameter, Short), _
                 CType(count, Short), _
                 mainPtr, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' The handle is released only after the native call has returned. Freeing it earlier
@@ -1465,7 +1465,7 @@ Namespace Driver
                                    ByVal pcArrayIndex As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns before pinning.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' Pinned for the same reason as in GetParAll. The native side writes count Single
             ' values through a raw pointer.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -1481,7 +1481,7 @@ Namespace Driver
                 CType(startParameter, Short), _
                 CType(count, Short), _
                 mainPtr, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' Released after the call, the same as in GetParAll.
@@ -1513,7 +1513,7 @@ Namespace Driver
                                    ByVal pcArrayIndex As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns before pinning.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
             ' Pinned while the native side writes Double values.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
                 pcArray, _
@@ -1528,7 +1528,7 @@ Namespace Driver
                 CType(startParameter, Short), _
                 CType(count, Short), _
                 mainPtr, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' Released only after the native call has returned.
@@ -1667,10 +1667,10 @@ Namespace Driver
         ''' <param name="errorNumber">Out,Int32: Error code.</param>
         Friend Function IsDataFifo(ByVal dataNumber As Integer, ByRef errorNumber As Int32) As Boolean
             ' Design mode reports False, the same as "does not exist".
-            If _ADwSys.inDesignMode Then Return False
+            If _AlreViaSystem.inDesignMode Then Return False
 
             ' Any non-zero native result counts as True, including a negative one.
-            Return CInt(IsDataFifoAnyCpu(CType(dataNumber, Short), CType(_ADwSys.DeviceNumber, Short), errorNumber)) <> 0
+            Return CInt(IsDataFifoAnyCpu(CType(dataNumber, Short), CType(_AlreViaSystem.DeviceNumber, Short), errorNumber)) <> 0
         End Function
 
         ''' <summary>
@@ -1697,13 +1697,13 @@ Namespace Driver
                                     ByVal message As Short, _
                                     ByRef errorNumber As Int32) As Short
             ' Design mode returns 0, which the XML summary defines as success.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' fileName is a ByVal copy placed in a VBByRefStr slot; write-backs do not reach the
             ' caller. message is passed through unchanged.
             Return LoadProcessAnyCpu( _
                 fileName, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 message, _
                 errorNumber _
             )
@@ -1729,12 +1729,12 @@ Namespace Driver
         ''' <param name="errorNumber">Out,Int32: Error code.</param>
         Friend Function StartProcess(ByVal processNumber As Integer, ByRef errorNumber As Int32) As Short
             ' Design mode returns 0, which reads as success.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' processNumber is narrowed to Short to match e_ADB_Start.
             Return StartProcessAnyCpu( _
                 CType(processNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1759,11 +1759,11 @@ Namespace Driver
         ''' <param name="errorNumber">Out,Int32: Error code.</param>
         Friend Function StopProcess(ByVal processNumber As Integer, ByRef errorNumber As Int32) As Short
             ' Design mode returns 0, which reads as success.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             Return StopProcessAnyCpu( _
                 CType(processNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1788,11 +1788,11 @@ Namespace Driver
         ''' <param name="errorNumber">Out,Int32: Error code.</param>
         Friend Function ClearProcess(ByVal processNumber As Integer, ByRef errorNumber As Int32) As Short
             ' Design mode returns 0, which reads as success.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             Return ClearProcessAnyCpu( _
                 CType(processNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -1835,7 +1835,7 @@ Namespace Driver
                                    ByVal dataType As Integer, _
                                    ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, which reads as success.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' dataType is passed through unchanged and is not mapped through
             ' TypeCodeToAlreViaSystemType, so the caller must supply the native type number itself.
@@ -1846,7 +1846,7 @@ Namespace Driver
                 CType(size, Int32), _
                 CType(location, Short), _
                 CType(dataType, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1873,11 +1873,11 @@ Namespace Driver
                                       ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, the same value the XML summary gives for a data field that
             ' does not exist.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             Return CInt(GetDataLengthAnyCpu( _
                 CType(dataNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -1920,7 +1920,7 @@ Namespace Driver
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and leaves pcArray unchanged.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned for the duration of e_Get_Data, which writes count Byte elements into managed
             ' memory.
@@ -1944,7 +1944,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' Released after the call. All GetData, SetData, GetFifo and SetFifo variants follow
@@ -1991,7 +1991,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int16 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2010,7 +2010,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2054,7 +2054,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int32 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2071,7 +2071,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2115,7 +2115,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int64 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2132,7 +2132,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2176,7 +2176,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Single elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2193,7 +2193,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2237,7 +2237,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Double elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2254,7 +2254,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2299,7 +2299,7 @@ Namespace Driver
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and sends nothing.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned so the native side reads from a fixed address while copying to the device.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2319,7 +2319,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2363,7 +2363,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int16 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2378,7 +2378,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
 
@@ -2423,7 +2423,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int32 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2438,7 +2438,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
 
@@ -2485,7 +2485,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int64 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2500,7 +2500,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2544,7 +2544,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Single elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2559,7 +2559,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2603,7 +2603,7 @@ Namespace Driver
                                    ByVal start As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Double elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2618,7 +2618,7 @@ Namespace Driver
                 CType(dataNumber, Short), _
                 start, _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2656,7 +2656,7 @@ Namespace Driver
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and leaves pcArray unchanged.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while e_Get_Fifo writes up to count Byte elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2673,7 +2673,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Byte), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2710,7 +2710,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int16 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2724,7 +2724,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int16), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2761,7 +2761,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int32 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2775,7 +2775,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int32), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2812,7 +2812,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Int64 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2826,7 +2826,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int64), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2863,7 +2863,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Single elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2877,7 +2877,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Single), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2914,7 +2914,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side writes Double elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2928,7 +2928,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Double), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -2968,7 +2968,7 @@ Namespace Driver
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and sends nothing.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while e_Set_Fifo reads count Byte elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -2983,7 +2983,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Byte), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3022,7 +3022,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int16 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3036,7 +3036,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int16), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3075,7 +3075,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int32 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3089,7 +3089,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int32), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3128,7 +3128,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Int64 elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3142,7 +3142,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Int64), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3181,7 +3181,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Single elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3195,7 +3195,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Single), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3234,7 +3234,7 @@ Namespace Driver
                                    ByVal dataNumber As Integer, _
                                    ByVal count As Integer, _
                                    ByRef errorNumber As Int32) As Short
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while the native side reads Double elements.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3248,7 +3248,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(TypeCode.Double), Short), _
                 CType(dataNumber, Short), _
                 count, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             pinnedArray.Free()
@@ -3276,12 +3276,12 @@ Namespace Driver
         Friend Function GetFifoCount(ByVal fifoNumber As Integer, _
                                      ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, which reads as an empty fifo.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' fifoNumber is narrowed to Short. A negative result is an error, not a count.
             Return CInt(GetFifoCountAnyCpu( _
                 CType(fifoNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -3306,11 +3306,11 @@ Namespace Driver
         Friend Function GetFifoEmpty(ByVal fifoNumber As Integer, _
                                      ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, which reads as a full fifo.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             Return CInt(GetFifoEmptyAnyCpu( _
                 CType(fifoNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             ))
         End Function
@@ -3335,11 +3335,11 @@ Namespace Driver
         Friend Function ClearFifo(ByVal fifoNumber As Integer, _
                                   ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 without clearing anything.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             Return ClearFifoAnyCpu( _
                 CType(fifoNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -3370,13 +3370,13 @@ Namespace Driver
                                       ByVal dataNumber As Integer, _
                                       ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and leaves pcArray as it was.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' pcArray is ByRef in the wrapper too, so text the native side writes comes back to
             ' the caller. With VBByRefStr the native side gets a buffer as long as the string's
             ' current length, so the caller must pre-size pcArray before calling. count counts
             ' words, not characters.
-            Return GetDataStringAnyCpu(pcArray, count, dataNumber, CType(_ADwSys.DeviceNumber, Short), errorNumber)
+            Return GetDataStringAnyCpu(pcArray, count, dataNumber, CType(_AlreViaSystem.DeviceNumber, Short), errorNumber)
         End Function
 
         ''' <summary>
@@ -3404,11 +3404,11 @@ Namespace Driver
                                       ByVal dataNumber As Integer, _
                                       ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and sends nothing.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' pcArray is a ByVal copy, so a VBByRefStr write-back from the native side is
             ' discarded. The whole string is sent.
-            Return SetDataStringAnyCpu(pcArray, dataNumber, CType(_ADwSys.DeviceNumber, Short), errorNumber)
+            Return SetDataStringAnyCpu(pcArray, dataNumber, CType(_AlreViaSystem.DeviceNumber, Short), errorNumber)
         End Function
 
         ''' <summary>
@@ -3430,13 +3430,13 @@ Namespace Driver
                                             ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0, the same value the XML summary gives for a data field that
             ' does not exist.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Unlike GetDataString, this call narrows dataNumber to Short, because
             ' e_Get_Data_String_Length takes a 16-bit number.
             Return GetDataStringLengthAnyCpu( _
                 CType(dataNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -3478,7 +3478,7 @@ Namespace Driver
                                       ByVal mode As FileMode, _
                                       ByRef errorNumber As Int32) As Short
             ' Design mode returns 0 and writes no file.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' The FileMode is converted before the native call, so an unsupported mode throws
             ' NotSupportedException and nothing reaches the device. In design mode the check is
@@ -3489,7 +3489,7 @@ Namespace Driver
                 startIndex, _
                 count, _
                 FileModeToAlreViaFileMode(mode), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
         End Function
@@ -3527,7 +3527,7 @@ Namespace Driver
                                         ByVal startIndex As Integer, _
                                         ByRef errorNumber As Int32) As Int32
             ' Design mode returns 0 and leaves errorNumber untouched.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' File2Data has no errorNumber parameter. Its return value is the only status, so it
             ' is stored into errorNumber and also returned. Unlike the other wrappers, this one
@@ -3537,7 +3537,7 @@ Namespace Driver
                 CType(TypeCodeToAlreViaSystemType(dataType), Short), _
                 CType(dataNumber, Short), _
                 startIndex, _
-                CType(_ADwSys.DeviceNumber, Short) _
+                CType(_AlreViaSystem.DeviceNumber, Short) _
             )
             ' The same value goes back both through errorNumber and as the function result.
             Return errorNumber
@@ -3576,7 +3576,7 @@ Namespace Driver
                                      ByVal pcArrayIndex As Integer, _
                                      ByRef errorNumber As Int32) As Short
             ' Design mode returns before pinning.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while e_Get_Memory_dsp writes count 32-bit values.
             Dim pinnedArray As GCHandle = GCHandle.Alloc( _
@@ -3591,7 +3591,7 @@ Namespace Driver
                 address, _
                 count, _
                 mainPtr, _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' Released only after the native call has returned.
@@ -3616,13 +3616,13 @@ Namespace Driver
         Friend Function GetDataType(ByVal dataNumber As Integer, _
                                     ByRef errorNumber As Int32) As DataTypes.AlreViaType
             ' Design mode returns the AlreViaType value 0, whether or not the enum names it.
-            If _ADwSys.inDesignMode Then Return CType(0, DataTypes.AlreViaType)
+            If _AlreViaSystem.inDesignMode Then Return CType(0, DataTypes.AlreViaType)
 
             ' The device number goes into the native nadr position, the second argument of
             ' e_GetDataTyp.
             Dim retval As Short = GetDataTypeAnyCpu( _
                 CType(dataNumber, Short), _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 errorNumber _
             )
             ' CType to an enum does not validate, so a native result with no named AlreViaType
@@ -3752,7 +3752,7 @@ Namespace Driver
         Friend Function GetDevId(ByVal pcArray() As Integer, _
                                      ByRef errorNumber As Int32) As Integer
             ' Design mode returns 0 and leaves pcArray unchanged.
-            If _ADwSys.inDesignMode Then Return 0
+            If _AlreViaSystem.inDesignMode Then Return 0
 
             ' Pinned while e_get_dev_id writes into the array. The native side receives no length,
             ' so the array must already be as large as the XML summary asks.
@@ -3764,7 +3764,7 @@ Namespace Driver
             Dim mainPtr As IntPtr = New IntPtr(pinnedArray.AddrOfPinnedObject().ToInt64())
             ' The device number comes first here, before the array pointer, matching e_get_dev_id.
             Dim ret As Short = GetDevIdAnyCpu( _
-                CType(_ADwSys.DeviceNumber, Short), _
+                CType(_AlreViaSystem.DeviceNumber, Short), _
                 mainPtr, _
                 errorNumber _
             )
@@ -3832,7 +3832,7 @@ Namespace Driver
                 GetDataToFileAnyCpu = New GetDataToFileHandler(AddressOf GetDataToFile32)
                 SetDataFromFileAnyCpu = New SetDataFromFileHandler(AddressOf SetDataFromFile32)
                 GetMemoryDSPAnyCpu = New GetMemoryDSPHandler(AddressOf GetMemoryDSP32)
-                GetConnectionTypeAnyCpu = New ADGetConnectionTypeHandler(AddressOf GetConnectionType32)
+                GetConnectionTypeAnyCpu = New GetConnectionTypeHandler(AddressOf GetConnectionType32)
                 GetDataTypeAnyCpu = New GetDataTypeHandler(AddressOf GetDataType32)
                 SetLanguageAnyCpu = New SetLanguageHandler(AddressOf SetLanguage32)
                 DebugModeOnAnyCpu = New DebugModeOnHandler(AddressOf DebugModeOn32)
@@ -3880,7 +3880,7 @@ Namespace Driver
                 GetDataToFileAnyCpu = New GetDataToFileHandler(AddressOf GetDataToFile64)
                 SetDataFromFileAnyCpu = New SetDataFromFileHandler(AddressOf SetDataFromFile64)
                 GetMemoryDSPAnyCpu = New GetMemoryDSPHandler(AddressOf GetMemoryDSP64)
-                GetConnectionTypeAnyCpu = New ADGetConnectionTypeHandler(AddressOf GetConnectionType64)
+                GetConnectionTypeAnyCpu = New GetConnectionTypeHandler(AddressOf GetConnectionType64)
                 GetDataTypeAnyCpu = New GetDataTypeHandler(AddressOf GetDataType64)
                 SetLanguageAnyCpu = New SetLanguageHandler(AddressOf SetLanguage64)
                 DebugModeOnAnyCpu = New DebugModeOnHandler(AddressOf DebugModeOn64)
@@ -3985,7 +3985,7 @@ Namespace Driver
         ''' </summary>
         Private Delegate Function DebugModeOnHandler(ByRef path As String, ByVal maxSize As Integer) As Integer
         Private Delegate Sub DebugModeOffHandler()
-        Private Delegate Function ADGetConnectionTypeHandler(ByVal DeviceNo As Short) As Integer
+        Private Delegate Function GetConnectionTypeHandler(ByVal DeviceNo As Short) As Integer
         Private Delegate Function ClearFifoHandler(ByVal fifoNumber As Short, _
                     ByVal DeviceNo As Short, ByRef errorNumber As Int32) As Short
         Private Delegate Function ClearProcessHandler(ByVal processNumber As Short, _
