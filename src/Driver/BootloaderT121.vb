@@ -5,7 +5,6 @@ Public Class BootloaderT121
     Implements BootloaderInterface
 
     Dim _alreviaSystem As AlreViaSystem
-    Dim S As String = ""
 
     Public Sub New(ByVal alreviaSystem As AlreViaSystem)
         Me._alreviaSystem = alreviaSystem
@@ -74,9 +73,9 @@ Public Class BootloaderT121
                 DebugWriteline("GetBootloaderAvailable Raus CheckDriver False")
                 Return False
             End If
-            Dim bvalue As Boolean = (GetVal(Offset_BootloaderAvailable) = 1)
-            DebugWriteline("GetBootloaderAvailable Raus: " + bvalue.ToString())
-            Return bvalue
+            Dim available As Boolean = (GetVal(Offset_BootloaderAvailable) = 1)
+            DebugWriteline("GetBootloaderAvailable Raus: " + available.ToString())
+            Return available
         Catch ex As BootloaderNotAvailableException
             DebugWriteline("GetBootloaderAvailable Raus Exception")
             Return False
@@ -111,7 +110,7 @@ Public Class BootloaderT121
 
                 ' The limit is QSPI_SIZE and is checked against the end offset of this file. The
                 ' message shows 10616832 \ 1024 = 10368 kbyte.
-                If SectorPosition + sourcebin.Length >= 10616832 Then
+                If SectorPosition + sourcebin.Length >= QSPI_SIZE Then
                     Throw New Exception("Selected files are too large for bootloader." + vbCrLf + _
                                         "Usable flash size is approximately " + (QSPI_SIZE \ 1024).ToString() + "kbyte.")
                 End If
@@ -190,9 +189,7 @@ Public Class BootloaderT121
                 Buffer.BlockCopy(asInt32, (bi * 128 + PROC_TABLE_OFFSET_TIMESTAMP_LOW) * 4, timestampAsInteger, 0, 8)
                 bc.BootloaderItems(bi).LastWriteTime = System.DateTime.FromBinary(timestampAsInteger(0))
 
-                Dim entryMagicFlag = asInt32(bi * 128 + PROC_TABLE_OFFSET_MAGIC_FLAG)
-
-                Dim filename As Byte() = New Byte(256) {}
+                Dim filename As Byte() = New Byte(MAX_FILENAME_LENGTH) {}
                 Buffer.BlockCopy(asInt32, (bi * 128 + PROC_TABLE_OFFSET_FILENAME) * 4, filename, 0, MAX_FILENAME_LENGTH)
                 Dim filenameString As String = ASCIIEncoding.UTF8.GetString(filename)
                 ' Removes the zero padding. A leading "..." from shortening stays part of the
@@ -228,8 +225,7 @@ Public Class BootloaderT121
     End Sub
 
     Private Function GetVal(ByVal offset As Integer) As Integer
-        Dim arrr As Integer() = CommData.GetAsInt32(offset, 1, FirstArrayIndex.Zero)
-        Return arrr(0)
+        Return CommData.GetAsInt32(offset, 1, FirstArrayIndex.Zero)(0)
     End Function
 
     ''' <summary>
@@ -250,14 +246,14 @@ Public Class BootloaderT121
             End Select
             Threading.Thread.Sleep(250)
             If eventHandling Then
-                Dim MaxSector As Integer = GetVal(2)
-                Dim CurrentSector As Integer = GetVal(5)
+                Dim MaxSector As Integer = GetVal(Offset_MaxSector)
+                Dim CurrentSector As Integer = GetVal(Offset_CurrentSector)
                 ' Maps controller progress into the range 20 to 90, above the 2/10/15 steps that
-                ' CheckDriver reports. GetVal(2) is MaxSector and GetVal(5) is CurrentSector. At
-                ' MaxSector 1000000 and CurrentSector 500000 this gives about 52.8.
-                Dim rpercode As Single = 1.0F * GetVal(5) * 70 / (GetVal(2) + QSPI_SECTOR_SIZE) + 20
+                ' CheckDriver reports. At MaxSector 1000000 and CurrentSector 500000 this gives
+                ' about 52.8.
+                Dim progress As Single = 1.0F * CurrentSector * 70 / (MaxSector + QSPI_SECTOR_SIZE) + 20
 
-                RaiseEvent BootloaderProgress(rpercode, CancelEventArgs)
+                RaiseEvent BootloaderProgress(progress, CancelEventArgs)
                 If CancelEventArgs.Cancel Then Return False
             End If
         End While
@@ -317,21 +313,21 @@ Public Class BootloaderT121
             Return True
         End If
 
-        Dim ce As New System.ComponentModel.CancelEventArgs(False)
-        RaiseEvent BootloaderFeedback(BootloaderInterface.FeedBackEnum.System_Not_Initialized, ce)
-        If ce.Cancel Then
+        Dim cancelEventArgs As New System.ComponentModel.CancelEventArgs(False)
+        RaiseEvent BootloaderFeedback(BootloaderInterface.FeedBackEnum.System_Not_Initialized, cancelEventArgs)
+        If cancelEventArgs.Cancel Then
             DebugWriteline("CheckDriver raus e.cancle true")
             Return False
         End If
 
-        RaiseEvent BootloaderProgress(2, ce)
+        RaiseEvent BootloaderProgress(2, cancelEventArgs)
         ' The bootloader process runs only on a controller booted as T12_1.
         _alreviaSystem.Boot(ProcessorType.T12_1)
-        RaiseEvent BootloaderProgress(10, ce)
-        Dim Processes As New Process(_alreviaSystem, 14)
-        Processes.Load("AlreVia-X-Bootloader.TC1D")
-        Processes.Start()
-        RaiseEvent BootloaderProgress(15, ce)
+        RaiseEvent BootloaderProgress(10, cancelEventArgs)
+        Dim bootloaderProcess As New Process(_alreviaSystem, 14)
+        bootloaderProcess.Load("AlreVia-X-Bootloader.TC1D")
+        bootloaderProcess.Start()
+        RaiseEvent BootloaderProgress(15, cancelEventArgs)
         ' Gives the started process time to fill its globals before the second check.
         Threading.Thread.Sleep(100)
         ' The second check rethrows, so any failure there reaches the caller.
@@ -345,11 +341,9 @@ Public Class BootloaderT121
     End Function
 
     Private Sub CopyDateToBuffer(ByVal Filename As String, ByVal Buffer() As Integer, ByVal BufferIndex As Integer)
-        Dim d As System.DateTime = File.GetLastWriteTime(Filename)
-        Dim dbin As Long = d.ToBinary()
         ' BitConverter.ToInt32 reads 4 bytes from an index, so 8 bytes of a 64-bit ToBinary value
         ' fill two ints. Readback rebuilds the Long by copying the same 8 bytes back in order.
-        Dim bytes As Byte() = System.BitConverter.GetBytes(dbin)
+        Dim bytes As Byte() = System.BitConverter.GetBytes(File.GetLastWriteTime(Filename).ToBinary())
         Buffer(BufferIndex) = System.BitConverter.ToInt32(bytes, 0)
         Buffer(BufferIndex + 1) = System.BitConverter.ToInt32(bytes, 4)
     End Sub
@@ -367,16 +361,16 @@ Public Class BootloaderT121
         Do While (pos > 0 AndAlso pos < bytes.Length AndAlso bytes(pos) > 127)
             pos += 1
         Loop
-        Dim s_pos As Integer = 0
+        Dim targetPos As Integer = 0
         If pos > 0 Then
             filenameBytes(0) = Asc(".")
             filenameBytes(1) = Asc(".")
             filenameBytes(2) = Asc(".")
-            s_pos = 3
+            targetPos = 3
         End If
         Do While (pos < bytes.Length)
-            filenameBytes(s_pos) = bytes(pos)
-            s_pos += 1
+            filenameBytes(targetPos) = bytes(pos)
+            targetPos += 1
             pos += 1
         Loop
 
