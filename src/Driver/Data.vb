@@ -45,7 +45,7 @@ Namespace Driver
                 Dim lastError As Integer
                 ' Each read is a fresh native call. The driver's own type is mapped to a TypeCode
                 ' by DataTypes.AlreViaTypeToTypeCode.
-                Dim driver17Type As DataTypes.AlreViaType = Me._AlreViaSystem.NativeMethods.GetDataType(Me._dataNumber, lastError)
+                Dim alreviaType As DataTypes.AlreViaType = Me._AlreViaSystem.NativeMethods.GetDataType(Me._dataNumber, lastError)
                 ' Any nonzero lastError is a driver failure and becomes a AlreViaSystemException
                 ' carrying that code; 0 is success. Every native call in this class follows this
                 ' pattern.
@@ -53,7 +53,7 @@ Namespace Driver
                     Throw New AlreViaSystemException(lastError)
                 End If
 
-                Return DataTypes.AlreViaTypeToTypeCode(driver17Type)
+                Return DataTypes.AlreViaTypeToTypeCode(alreviaType)
             End Get
         End Property
 
