@@ -93,7 +93,7 @@ Public Class AlreViaController
                             End If
                         End If
                         'Erweiterungen aus Konfiguration filtern
-                        Dim alreviaKonfigErw As Integer = CInt(alreviaKonfig(DataKonfiguration.Erweiterungen))
+                        Dim alreviaKonfigErw As Integer = alreviaKonfig(DataKonfiguration.Erweiterungen)
 
                         ' Bits derived from memory size and the Anybus type are added to the
                         ' extension mask before it is applied. For example, a GoldRevB with 512
@@ -103,31 +103,31 @@ Public Class AlreViaController
                                 ' The memory sizes were set by SpeicherausstattungErmitteln in
                                 ' Start before the timer was armed. This check depends on that
                                 ' order.
-                                If (CInt(ProgrammSpeicherInKiB) + DatenSpeicherInKiB) = 512 Then
+                                If (ProgrammSpeicherInKiB + DatenSpeicherInKiB) = 512 Then
                                     alreviaKonfigErw += 512
                                 End If
                             Case AlreViaSystemType.GoldII
-                                If (alreviaKonfigErw And 32) <> 0 Then 'Anybus Bit für AlreVia-GoldII
+                                If (alreviaKonfigErw And ErweiterungsTyp.GoldIIAnybus) <> 0 Then 'Anybus Bit für AlreVia-GoldII
                                     Select Case CType(alreviaKonfig(DataKonfiguration.AnybusType), GoldIIAnybusType)
                                         ' Only Profibus and DeviceNet add a bit. Any other Anybus
                                         ' type leaves the mask unchanged.
                                         Case GoldIIAnybusType.GoldIIAnybusTypeProfibus
                                             'Profibus
-                                            alreviaKonfigErw += 128
+                                            alreviaKonfigErw += ErweiterungsTyp.GoldIIProfibus
                                         Case GoldIIAnybusType.GoldIIAnybusTypeDeviceNet
                                             'DeviceNet
-                                            alreviaKonfigErw += 256
+                                            alreviaKonfigErw += ErweiterungsTyp.GoldIIDeviceNet
                                     End Select
                                 End If
-                                If (alreviaKonfigErw And 8) <> 0 Then
-                                    If (alreviaKonfigErw And 64) = 0 Then
-                                        alreviaKonfigErw += 512
+                                If (alreviaKonfigErw And ErweiterungsTyp.GoldIICan) <> 0 Then
+                                    If (alreviaKonfigErw And ErweiterungsTyp.GoldIICanType) = 0 Then
+                                        alreviaKonfigErw += ErweiterungsTyp.GoldIICanHS
                                     Else
-                                        alreviaKonfigErw += 1024
+                                        alreviaKonfigErw += ErweiterungsTyp.GoldIICanLS
                                     End If
                                 End If
                             Case AlreViaSystemType.Light16RevA, AlreViaSystemType.Light16RevB
-                                If (CInt(ProgrammSpeicherInKiB) + DatenSpeicherInKiB) = 512 Then
+                                If (ProgrammSpeicherInKiB + DatenSpeicherInKiB) = 512 Then
                                     alreviaKonfigErw += 16
                                 End If
                         End Select
